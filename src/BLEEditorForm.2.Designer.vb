@@ -1,0 +1,65 @@
+Partial Class BLEEditorForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnAddNew As System.Windows.Forms.Button
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents NewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chbSkeepRepeat As System.Windows.Forms.CheckBox
+    Friend WithEvents btnInsert As System.Windows.Forms.Button
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents btnColorLeft As System.Windows.Forms.Button
+    Friend WithEvents btnColorRight As System.Windows.Forms.Button
+    Friend WithEvents btnColorMusic As System.Windows.Forms.Button
+    Friend WithEvents btnSoftKeysBar As System.Windows.Forms.Button
+    Friend WithEvents btnBackLine As System.Windows.Forms.Button
+    Friend WithEvents btnSoftKeys As System.Windows.Forms.Button
+    Friend WithEvents tbM2LeftLedId As System.Windows.Forms.TextBox
+    Friend WithEvents tbM1BottomLedId As System.Windows.Forms.TextBox
+    Friend WithEvents tbM1TopLedId As System.Windows.Forms.TextBox
+    Friend WithEvents tbDisplayLedId As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents cbKeyboardMode3 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbKeyboardMode2 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbKeyboardMode1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents tbSoftBarLedId As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents tbM3OneLedId As System.Windows.Forms.TextBox
+    Friend WithEvents tbM2RightLedId As System.Windows.Forms.TextBox
+    Friend WithEvents tbBackLinesLedId As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents tbColorMusicLedId As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents tbSoftKeysLedId As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents cmbModel As System.Windows.Forms.ComboBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents tbColorRightLedId As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents tbColorLeftLedId As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents btnSaveConfig As System.Windows.Forms.Button
+    Friend WithEvents btnAddNewModel As System.Windows.Forms.Button
+    Friend WithEvents bSR4 As System.Windows.Forms.Button
+    Friend WithEvents bSR3 As System.Windows.Forms.Button
+    Friend WithEvents bSR2 As System.Windows.Forms.Button
+    Friend WithEvents bSR1 As System.Windows.Forms.Button
+    Friend WithEvents bSl4 As System.Windows.Forms.Button
+    Friend WithEvents bSl3 As System.Windows.Forms.Button
+    Friend WithEvents bSl2 As System.Windows.Forms.Button
+    Friend WithEvents bSl1 As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents btnSet As System.Windows.Forms.Button
+    Friend WithEvents btnJoyTop As System.Windows.Forms.Button
+    Friend WithEvents btnJoyBottom As System.Windows.Forms.Button
+
+End Class

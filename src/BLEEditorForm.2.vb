@@ -1,0 +1,596 @@
+Partial Public Class BLEEditorForm
+    Inherits System.Windows.Forms.Form
+
+#Region "Service methods"
+
+    ''' <summary>
+    ''' This method make a smut effect with button
+    ''' </summary>
+    ''' <param name="bttControl">Transmit button for effect</param>
+    ''' <param name="colorR">Value of RED color</param>
+    ''' <param name="colorG">Vale of GREEN color</param>
+    ''' <param name="colorB">Value of BLUE color</param>
+    ''' <param name="atimeToSleepInMC">Period of smut effect</param>
+    Public Sub spillOverColor(ByRef bttControl As System.Windows.Forms.Button, ByVal colorR As Integer, ByVal colorG As Integer, ByVal colorB As Integer, ByVal atimeToSleepInMC As Integer)
+
+        ' Start, End and the period live in shared fields read by the step and counting methods,
+        ' so only one fade can run at a time.
+        timeToSleepInMC = atimeToSleepInMC
+
+        StartR = bttControl.BackColor.R
+        StartG = bttControl.BackColor.G
+        StartB = bttControl.BackColor.B
+
+        EndR = colorR
+        EndG = colorG
+        EndB = colorB
+
+        ' Color equality also compares the named or system colour state, not only RGB, so a button
+        ' with a named colour is not equal to the same RGB made by FromArgb. When it is equal, the
+        ' caller waits the whole period and the fade below then takes a single pass. colorR,
+        ' colorG and colorB must each be 0 to 255 or FromArgb throws.
+        If bttControl.BackColor = Color.FromArgb(EndR, EndG, EndB) Then
+            System.Threading.Thread.Sleep(atimeToSleepInMC)
+        End If
+
+        Dim removeMax As Integer
+        Dim removeMin As Integer
+
+        Dim removeFirst As Integer
+        Dim removeTwo As Integer
+        Dim removeThree As Integer
+
+        removeFirst = EndR - StartR
+        removeTwo = EndG - StartG
+        removeThree = EndB - StartB
+
+        Dim list As New List(Of Integer)
+
+        If EndR = StartR Then
+            StartR = StartR + 1
+        End If
+        If EndG = StartG Then
+            StartG = StartG + 1
+        End If
+        If EndB = StartB Then
+            StartB = StartB + 1
+        End If
+
+        ' The value -1 marks a channel already at its target, so the step loops leave it alone.
+        If removeFirst = 0 Then
+            StartR = -1
+        End If
+        If removeTwo = 0 Then
+            StartG = -1
+        End If
+        If removeThree = 0 Then
+            StartB = -1
+        End If
+
+        list.Add(removeFirst)
+        list.Add(removeTwo)
+        list.Add(removeThree)
+
+        list.Sort()
+
+        removeMax = list(list.Count - 1)
+
+        ' No channel rises, so the fade runs downward, sized by the largest fall.
+        If removeMax <= 0 Then
+            removeMin = list(0)
+
+            forMinValue(removeMin, bttControl)
+
+        Else
+            ' At least one channel rises. Channels that fall are set straight to their target on
+            ' the first pass rather than faded.
+            forMaxValue(removeMax, bttControl)
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Back effect spillOverColor(...), transmit button to BACKCOLOR end color
+    ''' </summary>
+    ''' <param name="MaxValue">Largest difference between end and start color components</param>
+    ''' <param name="bttControl">Button for effect</param>
+    Public Sub forMaxValue(ByVal MaxValue As Integer, ByRef bttControl As System.Windows.Forms.Button)
+
+
+        ' This is the step size per pass. The division is floating point, and the result is
+        ' rounded half to even when stored: 200 / (1000 / 100) = 20, while 25 / 10 = 2.5 becomes
+        ' 2. A period of 0 makes the quotient infinite or undefined, and storing that in an
+        ' Integer throws.
+        Dim ras As Integer = (MaxValue / (timeToSleepInMC / 100))
+        If ras < 1 Then
+            ras = 1
+        End If
+
+        Dim RemoveMaREnd As Boolean
+        Dim RemoveMaGOEnd As Boolean
+        Dim RemoveMaBLEnd As Boolean
+
+        ' The pause per step is the step count times 10 ms, so a whole fade lasts about the count
+        ' squared times 10 ms. For example, a rise of 200 over a period of 1000 gives ras 20,
+        ' which means 11 passes, a pause of 110 ms each, and about 1210 ms in all.
+        Dim Leep As Integer = countTransactionMAXValue(ras) * 10
+
+        RemoveMaREnd = True
+        RemoveMaGOEnd = True
+        RemoveMaBLEnd = True
+
+        While RemoveMaREnd Or RemoveMaGOEnd Or RemoveMaBLEnd
+
+            If StartR > EndR Then
+                StartR = EndR
+                RemoveMaREnd = False
+            Else
+                ' A channel that passes its target is set back to it on the next pass, so one
+                ' frame can show up to ras - 1 beyond the target, never above 255.
+                If StartR <> -1 AndAlso StartR <> EndR Then
+                    StartR = StartR + ras
+                Else : RemoveMaREnd = False
+                End If
+
+                If StartR > 255 Then
+                    StartR = 255
+                    RemoveMaREnd = False
+                End If
+            End If
+
+            If StartB > EndB Then
+                StartB = EndB
+                RemoveMaBLEnd = False
+            Else
+                If StartB <> -1 AndAlso StartB <> EndB Then
+                    StartB = StartB + ras
+                Else
+                    RemoveMaBLEnd = False
+                End If
+
+                If StartB > 255 Then
+                    StartB = 255
+                    RemoveMaBLEnd = False
+                End If
+            End If
+
+            If StartG > EndG Then
+                StartG = EndG
+                RemoveMaGOEnd = False
+            Else
+                If StartG <> -1 AndAlso StartG <> EndG Then
+                    StartG = StartG + ras
+                Else
+                    RemoveMaGOEnd = False
+                End If
+
+                If StartG > 255 Then
+                    StartG = 255
+                    RemoveMaGOEnd = False
+                End If
+            End If
+
+
+            ' This pumps pending window messages so the new colour paints and the form keeps
+            ' responding while Sleep blocks the UI thread. Event handlers can run at this point.
+            Application.DoEvents()
+
+            Dim colorList As New List(Of Integer)
+            Dim realColorList As New List(Of Integer)
+
+            colorList.Add(StartR)
+            colorList.Add(StartG)
+            colorList.Add(StartB)
+
+            ' Both names refer to the same list, so -1 entries are replaced in place.
+            realColorList = colorList
+
+            ' A channel still at -1 is never moved by this loop and is drawn with component 0.
+            For i As Integer = 0 To 2
+                If colorList(i) = -1 Then
+                    realColorList(i) = 0
+                End If
+            Next
+
+            bttControl.BackColor = Color.FromArgb(realColorList(0), realColorList(1), realColorList(2))
+
+            System.Threading.Thread.Sleep(Leep)
+
+        End While
+
+    End Sub
+
+    ''' <summary>
+    ''' Back effect spillOverColor(...), transmit button to BACKCOLOR end color
+    ''' </summary>
+    ''' <param name="MinValue">Smallest difference between end and start color components</param>
+    ''' <param name="bttControl">Button for effect</param>
+    Public Sub forMinValue(ByVal MinValue As Integer, ByRef bttControl As System.Windows.Forms.Button)
+
+        Dim ras As Integer = (MinValue / (timeToSleepInMC / 100))
+        ' The step is clamped to at least one unit downward so every pass moves. A fall of 200
+        ' over a period of 1000 gives -20.
+        If ras > -1 Then
+            ras = -1
+        End If
+
+        Dim RemoveMiREnd As Boolean
+        Dim RemoveMiGOEnd As Boolean
+        Dim RemoveMiBLEnd As Boolean
+
+        RemoveMiREnd = True
+        RemoveMiGOEnd = True
+        RemoveMiBLEnd = True
+
+        Dim Leep As Integer
+
+        Leep = countTransactionMINValue(ras) * 10
+
+        While RemoveMiREnd Or RemoveMiGOEnd Or RemoveMiBLEnd
+
+            If StartR < EndR Then
+                StartR = EndR
+                RemoveMiREnd = False
+            Else
+                If StartR <> -1 AndAlso StartR <> EndR Then
+                    StartR = StartR + ras
+                Else : RemoveMiREnd = False
+                End If
+
+                If StartR < 0 Then
+                    StartR = 0
+                    RemoveMiREnd = False
+                End If
+            End If
+
+            If StartB < EndB Then
+                StartB = EndB
+                RemoveMiBLEnd = False
+            Else
+                If StartB <> -1 AndAlso StartB <> EndB Then
+                    StartB = StartB + ras
+                Else
+                    RemoveMiBLEnd = False
+                End If
+
+                If StartB < 0 Then
+                    StartB = 0
+                    RemoveMiBLEnd = False
+                End If
+            End If
+
+            If StartG < EndG Then
+                StartG = EndG
+                RemoveMiGOEnd = False
+            Else
+                If StartG <> -1 AndAlso StartG <> EndG Then
+                    StartG = StartG + ras
+                Else
+                    RemoveMiGOEnd = False
+                End If
+
+                If StartG < 0 Then
+                    StartG = 0
+                    RemoveMiGOEnd = False
+                End If
+            End If
+
+
+            Application.DoEvents()
+
+            Dim colorList As New List(Of Integer)
+            Dim realColorList As New List(Of Integer)
+
+            colorList.Add(StartR)
+            colorList.Add(StartG)
+            colorList.Add(StartB)
+
+            realColorList = colorList
+
+            ' A -1 channel never reaches this point, because it is below every target and was set
+            ' to that target on the first pass.
+            For i As Integer = 0 To 2
+                If colorList(i) = -1 Then
+                    realColorList(i) = 0
+                End If
+            Next
+
+            bttControl.BackColor = Color.FromArgb(realColorList(0), realColorList(1), realColorList(2))
+
+            System.Threading.Thread.Sleep(Leep)
+
+        End While
+
+    End Sub
+
+    ''' <summary>
+    ''' This is a dry run of the forMinValue loop on local copies. It returns the number of passes,
+    ''' the last of which only clears the flags. It leaves the Start and End fields unchanged, and
+    ''' it must stay step for step in line with that loop or the pause per step no longer fits.
+    ''' </summary>
+    Public Function countTransactionMINValue(ByVal ras As Integer) As Integer
+
+        Dim count As Integer = 0
+        Dim RemoveMiREnd As Boolean
+        Dim RemoveMiGOEnd As Boolean
+        Dim RemoveMiBLEnd As Boolean
+        Dim EndRT As Integer = EndR
+        Dim EndGT As Integer = EndG
+        Dim EndBT As Integer = EndB
+
+        Dim endRTT As Integer = StartR
+        Dim endGTT As Integer = StartG
+        Dim endBTT As Integer = StartB
+
+        RemoveMiREnd = True
+        RemoveMiGOEnd = True
+        RemoveMiBLEnd = True
+
+        While RemoveMiREnd Or RemoveMiGOEnd Or RemoveMiBLEnd
+
+            If endRTT < EndRT Then
+                endRTT = EndRT
+                RemoveMiREnd = False
+            Else
+                If endRTT <> -1 AndAlso endRTT <> EndRT Then
+                    endRTT = endRTT + ras
+                Else : RemoveMiREnd = False
+                End If
+
+                If endRTT < 0 Then
+                    endRTT = 0
+                    RemoveMiREnd = False
+                End If
+            End If
+
+            If endBTT < EndBT Then
+                endBTT = EndBT
+                RemoveMiBLEnd = False
+            Else
+                If endBTT <> -1 AndAlso endBTT <> EndBT Then
+                    endBTT = endBTT + ras
+                Else
+                    RemoveMiBLEnd = False
+                End If
+
+                If endBTT < 0 Then
+                    endBTT = 0
+                    RemoveMiBLEnd = False
+                End If
+            End If
+
+            If endGTT < EndGT Then
+                endGTT = EndGT
+                RemoveMiGOEnd = False
+            Else
+                If endGTT <> -1 AndAlso endGTT <> EndGT Then
+                    endGTT = endGTT + ras
+                Else
+                    RemoveMiGOEnd = False
+                End If
+
+                If endGTT < 0 Then
+                    endGTT = 0
+                    RemoveMiGOEnd = False
+                End If
+            End If
+
+
+            Application.DoEvents()
+
+
+            Dim colorList As New List(Of Integer)
+            Dim realColorList As New List(Of Integer)
+
+            colorList.Add(endRTT)
+            colorList.Add(endGTT)
+            colorList.Add(endBTT)
+
+            realColorList = colorList
+
+            For i As Integer = 0 To 2
+                If colorList(i) = -1 Then
+                    realColorList(i) = 0
+                End If
+            Next
+
+
+            count = count + 1
+        End While
+
+
+        Return count
+    End Function
+
+    ''' <summary>
+    ''' This is a dry run of the forMaxValue loop on local copies. It returns the number of passes,
+    ''' the last of which only clears the flags. It leaves the Start and End fields unchanged, and
+    ''' it must stay step for step in line with that loop or the pause per step no longer fits.
+    ''' </summary>
+    Public Function countTransactionMAXValue(ByVal ras As Integer) As Integer
+
+
+        Dim count As Integer = 0
+        Dim RemoveMaREnd As Boolean
+        Dim RemoveMaGOEnd As Boolean
+        Dim RemoveMaBLEnd As Boolean
+        Dim EndRT As Integer = EndR
+        Dim EndGT As Integer = EndG
+        Dim EndBT As Integer = EndB
+
+        Dim endRTT As Integer = StartR
+        Dim endGTT As Integer = StartG
+        Dim endBTT As Integer = StartB
+
+        RemoveMaREnd = True
+        RemoveMaGOEnd = True
+        RemoveMaBLEnd = True
+
+        While RemoveMaREnd Or RemoveMaGOEnd Or RemoveMaBLEnd
+
+            If endRTT > EndRT Then
+                endRTT = EndRT
+                RemoveMaREnd = False
+            Else
+                If endRTT <> -1 AndAlso endRTT <> EndRT Then
+                    endRTT = endRTT + ras
+                Else : RemoveMaREnd = False
+                End If
+
+                If endRTT > 255 Then
+                    endRTT = 255
+                    RemoveMaREnd = False
+                End If
+            End If
+
+            If endBTT > EndBT Then
+                endBTT = EndBT
+                RemoveMaBLEnd = False
+            Else
+                If endBTT <> -1 AndAlso endBTT <> EndBT Then
+                    endBTT = endBTT + ras
+                Else
+                    RemoveMaBLEnd = False
+                End If
+
+                If endBTT > 255 Then
+                    endBTT = 255
+                    RemoveMaBLEnd = False
+                End If
+            End If
+
+            If endGTT > EndGT Then
+                endGTT = EndG
+                RemoveMaGOEnd = False
+            Else
+                If endGTT <> -1 AndAlso endGTT <> EndGT Then
+                    endGTT = endGTT + ras
+                Else
+                    RemoveMaGOEnd = False
+                End If
+
+                If endGTT > 255 Then
+                    endGTT = 255
+                    RemoveMaGOEnd = False
+                End If
+            End If
+
+
+            Application.DoEvents()
+
+
+            Dim colorList As New List(Of Integer)
+            Dim realColorList As New List(Of Integer)
+
+            colorList.Add(endRTT)
+            colorList.Add(endGTT)
+            colorList.Add(endBTT)
+
+            realColorList = colorList
+
+            For i As Integer = 0 To 2
+                If colorList(i) = -1 Then
+                    realColorList(i) = 0
+                End If
+            Next
+
+
+            count = count + 1
+        End While
+
+
+        Return count
+    End Function
+
+#End Region
+
+#Region "Event handlers"
+
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+        Me.OpenFileDialog1.Filter = "*.ble|*.ble"
+        ' The name is cleared so the dialog does not start with the last file's name. Only .ble
+        ' files are listed, and cancelling leaves the loaded data unchanged.
+        Me.OpenFileDialog1.FileName = ""
+        If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Me.LoadBleFile(Me.OpenFileDialog1.FileName)
+        End If
+    End Sub
+#End Region
+
+    Public Function GetColorLedDescriptionByID(ByVal nID As Integer) As String
+        Dim sDescription As String = ""
+
+        ' This matches on the exact text of the box, so spaces or leading zeros around the id
+        ' never match. If neither box matches, the result is an empty string.
+        If Me.tbColorLeftLedId.Text.Equals(nID.ToString) Then
+            Return "ColorLeft"
+        End If
+
+        If Me.tbColorRightLedId.Text.Equals(nID.ToString) Then
+            Return "ColorRight"
+        End If
+
+        Return sDescription
+    End Function
+
+    Public Function GetLedDescriptionByID(ByVal nID As Integer) As String
+        Dim sDescription As String = ""
+
+        ' Boxes are checked in this order and the first match wins, so an id entered in two boxes
+        ' always gets the earlier name. If no box matches, the result is an empty string.
+        If Me.tbDisplayLedId.Text.Equals(nID.ToString) Then
+            Return "Display"
+        End If
+
+        If Me.tbSoftBarLedId.Text.Equals(nID.ToString) Then
+            Return "SoftBar"
+        End If
+
+        If Me.tbColorMusicLedId.Text.Equals(nID.ToString) Then
+            Return "Walkman (ColorMusic)"
+        End If
+
+        If Me.tbBackLinesLedId.Text.Equals(nID.ToString) Then
+            Return "BackLines"
+        End If
+
+        If Me.tbSoftKeysLedId.Text.Equals(nID.ToString) Then
+            Return "SoftKeys"
+        End If
+
+        If Me.tbJoyBarOneLedId.Text.Equals(nID.ToString) Then
+            Return "JoyBar-Mode1-One"
+        End If
+
+        If Me.tbJoyBarTopLedId.Text.Equals(nID.ToString) Then
+            Return "JoyBar-Mode2-Top"
+        End If
+
+        If Me.tbJoyBarBottomLedId.Text.Equals(nID.ToString) Then
+            Return "JoyBar-Mode2-Bottom"
+        End If
+
+        If Me.tbM1TopLedId.Text.Equals(nID.ToString) Then
+            Return "Keyboard-Mode1-Top"
+        End If
+
+        If Me.tbM1BottomLedId.Text.Equals(nID.ToString) Then
+            Return "Keyboard-Mode1-Bottom"
+        End If
+
+        If Me.tbM2LeftLedId.Text.Equals(nID.ToString) Then
+            Return "Keyboard-Mode2-Left"
+        End If
+
+        If Me.tbM2RightLedId.Text.Equals(nID.ToString) Then
+            Return "Keyboard-Mode2-Right"
+        End If
+
+        If Me.tbM3OneLedId.Text.Equals(nID.ToString) Then
+            Return "Keyboard-Mode3-One"
+        End If
+
+        Return sDescription
+
+    End Function
+End Class
