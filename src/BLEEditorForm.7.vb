@@ -1,0 +1,115 @@
+Imports System.Xml
+
+Partial Public Class BLEEditorForm
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Returns the model element under xmlModels whose Name attribute is sName, or Nothing when no
+    ''' model has that name.
+    ''' </summary>
+    Private Function GetChNodeByName(ByVal xmlModels As XmlElement, ByVal sName As String) As XmlElement
+        For Each xmlModel As XmlElement In xmlModels.ChildNodes
+            If xmlModel.GetAttribute("Name").Equals(sName) Then Return xmlModel
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' The command ID of a Command combo entry such as "0F - Fade", read as hex like the catalogue.
+    ''' </summary>
+    Private Function GetCommandIdByText(ByVal sCommand As String) As Integer
+        Return Integer.Parse(sCommand.Split(" "c)(0), Globalization.NumberStyles.HexNumber)
+    End Function
+
+    ''' <summary>
+    ''' Shows the selected row in the editor and its end state on the phone picture. The row
+    ''' buttons are usable only while a row is selected.
+    ''' </summary>
+    Private Sub lvBleCommands_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvBleCommands.SelectedIndexChanged
+        Dim bSelected As Boolean = lvBleCommands.SelectedItems.Count > 0
+        btnInsert.Enabled = bSelected
+        btnDelete.Enabled = bSelected
+        btnDeleteAll.Enabled = bSelected
+        btnMoveUp.Enabled = bSelected
+        btnMoveDown.Enabled = bSelected
+        If Not bSelected Then
+            DisableAllParamControls()
+            Return
+        End If
+
+        Dim lvi As ListViewItem = lvBleCommands.SelectedItems(0)
+        SetAllParams(lvi)
+        ' A row whose parameters are still empty or not numbers has no end state to show yet.
+        Try
+            renderitem(lvi, True)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The command picked in the combo becomes the selected row's command, and SetAllParams lays
+    ''' out its parameter fields.
+    ''' </summary>
+    Private Sub cbCommand_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbCommand.SelectedIndexChanged
+        If lvBleCommands.SelectedItems.Count = 0 Then Return
+        Dim lvi As ListViewItem = lvBleCommands.SelectedItems(0)
+        lvi.Tag = GetCommandIdByText(cbCommand.Text)
+        lvi.SubItems(1).Text = cbCommand.Text
+        SetAllParams(lvi)
+    End Sub
+
+    Private Sub AddItem()
+        NewItem(lvBleCommands.Items.Count)
+    End Sub
+
+    Private Sub InsertItem()
+        If lvBleCommands.SelectedItems.Count = 0 Then Return
+        NewItem(lvBleCommands.SelectedItems(0).Index)
+    End Sub
+
+    ''' <summary>
+    ''' Puts a new row at nIndex with the command chosen in the Command combo, or the first command
+    ''' when none is chosen yet, and selects it.
+    ''' </summary>
+    Private Sub NewItem(ByVal nIndex As Integer)
+        Dim sCommand As String = cbCommand.Text
+        If sCommand.Length = 0 Then
+            If cbCommand.Items.Count = 0 Then Return
+            sCommand = cbCommand.Items(0)
+        End If
+
+        Dim lvi As ListViewItem = lvBleCommands.Items.Insert(nIndex, "")
+        lvi.Tag = GetCommandIdByText(sCommand)
+        lvi.SubItems.Add(sCommand)
+        SelectItem(lvi)
+    End Sub
+
+    ''' <summary>
+    ''' Removes the selected row and selects the one that took its place, or the new last row.
+    ''' </summary>
+    Private Sub DeleteItem()
+        If lvBleCommands.SelectedItems.Count = 0 Then Return
+        Dim nIndex As Integer = lvBleCommands.SelectedItems(0).Index
+        lvBleCommands.Items.RemoveAt(nIndex)
+        nIndex = Math.Min(nIndex, lvBleCommands.Items.Count - 1)
+        If nIndex < 0 Then
+            SelectItem(Nothing)
+        Else
+            SelectItem(lvBleCommands.Items(nIndex))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Numbers the rows 1 to n, then selects lvi when it is given.
+    ''' </summary>
+    Private Sub SelectItem(ByVal lvi As ListViewItem)
+        For i As Integer = 0 To lvBleCommands.Items.Count - 1
+            lvBleCommands.Items(i).Text = CStr(i + 1)
+        Next
+        If IsNothing(lvi) Then Return
+        lvi.Focused = True
+        lvi.Selected = True
+        lvi.EnsureVisible()
+    End Sub
+
+End Class

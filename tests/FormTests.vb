@@ -1,0 +1,135 @@
+Imports System.IO
+
+<Assembly: CollectionBehavior(CollectionBehavior.CollectionPerAssembly)>
+
+''' <summary>
+''' Shared steps of the form tests: a shown form, a .ble file written by the test, and a row picked
+''' as a user picks it.
+''' </summary>
+Public Module FormTestSteps
+
+    Public Function ShowForm() As BLEEditorForm
+        Dim form As New BLEEditorForm()
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    ''' <summary>
+    ''' Writes a .ble file: the version word, then each row's command ID and parameters.
+    ''' </summary>
+    Public Function WriteBle(ByVal nVersion As Integer, ByVal ParamArray rows As Integer()()) As String
+        Dim sPath As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".ble")
+        Using writer As New BinaryWriter(File.Create(sPath))
+            writer.Write(nVersion)
+            For Each row As Integer() In rows
+                For Each nValue As Integer In row
+                    writer.Write(nValue)
+                Next
+            Next
+        End Using
+        Return sPath
+    End Function
+
+    Public Sub SelectRow(ByVal form As BLEEditorForm, ByVal nIndex As Integer)
+        form.lvBleCommands.Items(nIndex).Selected = True
+        Application.DoEvents()
+    End Sub
+
+    Public Function RowTexts(ByVal form As BLEEditorForm, ByVal nIndex As Integer) As String()
+        Dim lvi As ListViewItem = form.lvBleCommands.Items(nIndex)
+        Return Enumerable.Range(0, lvi.SubItems.Count).Select(Function(i) lvi.SubItems(i).Text).ToArray()
+    End Function
+
+End Module
+
+Public Class StartAndRowsTests
+
+    <Fact>
+    Public Sub StartFillsCommandsAndMakesModelsDb()
+        Dim sModels As String = Path.Combine(Application.StartupPath, "ModelsDb.xml")
+        File.Delete(sModels)
+        Using form As BLEEditorForm = ShowForm()
+            Assert.Equal(15, form.cbCommand.Items.Count)
+            Assert.Equal("01 - Delay", form.cbCommand.Items(0))
+            Assert.Equal("0F - Fade", form.cbCommand.Items(13))
+        End Using
+        Dim xmlModels As New Xml.XmlDocument
+        xmlModels.Load(sModels)
+        Assert.Equal("Models", xmlModels.DocumentElement.Name)
+    End Sub
+
+    <Fact>
+    Public Sub OpenListsRowsWithNamesAndLeds()
+        Dim sPath As String = WriteBle(3, {2, 5, 100}, {3, 200}, {6, 1, 255, 0, 0, 300, 0}, {15, 1, 2, 3}, {4, 7, 40, 300})
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sPath)
+            Assert.Equal(5, form.lvBleCommands.Items.Count)
+            Assert.Equal({"1", "02 - Change 1 LED", "5", "100"}, RowTexts(form, 0))
+            Assert.Equal({"4", "0F - Fade", "1", "2", "3"}, RowTexts(form, 3))
+            Assert.Equal({"5", "04 - Blink", "7", "40", "300"}, RowTexts(form, 4))
+            Assert.Equal({"5", "7"}, form.lvLeds.Items.Cast(Of ListViewItem).Select(Function(lvi) lvi.Text))
+            Assert.Equal({"1"}, form.lvColorLeds.Items.Cast(Of ListViewItem).Select(Function(lvi) lvi.Text))
+            Assert.Equal("3", form.tbVersion.Text)
+            Assert.EndsWith(Path.GetFileNameWithoutExtension(sPath) & ".ble", form.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SelectingRowFillsEditor()
+        Dim sPath As String = WriteBle(1, {2, 5, 100}, {4, 7, 40, 300})
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sPath)
+            SelectRow(form, 1)
+            Assert.Equal("04 - Blink", form.cbCommand.Text)
+            Assert.Equal({"7", "40", "300"}, {form.tbP1.Text, form.tbP2.Text, form.tbP3.Text})
+            Assert.Equal({"LED ID", "Light %", "Time ms"}, {form.lP1.Text, form.lP2.Text, form.lP3.Text})
+            Assert.False(form.tbP4.Enabled)
+            Assert.True(form.btnInsert.Enabled AndAlso form.btnDelete.Enabled AndAlso form.btnMoveDown.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChangingCommandRewritesSelectedRow()
+        Dim sPath As String = WriteBle(1, {4, 7, 40, 300}, {3, 200})
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sPath)
+            form.cbCommand.SelectedItem = "02 - Change 1 LED"
+            Application.DoEvents()
+            Assert.Equal(2, form.lvBleCommands.Items(0).Tag)
+            Assert.Equal({"1", "02 - Change 1 LED", "7", "40"}, RowTexts(form, 0))
+            Assert.Equal("Light %", form.lP2.Text)
+            Assert.False(form.tbP3.Enabled)
+            Assert.Equal({"2", "03 - Wait", "200"}, RowTexts(form, 1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AddInsertDeleteKeepRowsNumbered()
+        Dim sPath As String = WriteBle(1, {3, 100}, {3, 200})
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sPath)
+            form.cbCommand.SelectedItem = "02 - Change 1 LED"
+            form.btnAddNew.PerformClick()
+            Assert.Equal({"3", "02 - Change 1 LED", "", ""}, RowTexts(form, 2))
+            Assert.True(form.lvBleCommands.Items(2).Selected)
+
+            SelectRow(form, 1)
+            form.btnInsert.PerformClick()
+            Assert.Equal(4, form.lvBleCommands.Items.Count)
+            Assert.Equal({"2", "03 - Wait", ""}, RowTexts(form, 1))
+            Assert.Equal({"3", "03 - Wait", "200"}, RowTexts(form, 2))
+            Assert.True(form.lvBleCommands.Items(1).Selected)
+
+            form.btnDelete.PerformClick()
+            Assert.Equal({"2", "03 - Wait", "200"}, RowTexts(form, 1))
+            Assert.True(form.lvBleCommands.Items(1).Selected)
+
+            SelectRow(form, 2)
+            form.btnDelete.PerformClick()
+            Assert.Equal(2, form.lvBleCommands.Items.Count)
+            Assert.True(form.lvBleCommands.Items(1).Selected)
+        End Using
+    End Sub
+
+End Class
