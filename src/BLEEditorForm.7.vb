@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Xml
 
 Partial Public Class BLEEditorForm
@@ -110,6 +111,86 @@ Partial Public Class BLEEditorForm
         lvi.Focused = True
         lvi.Selected = True
         lvi.EnsureVisible()
+    End Sub
+
+    Private Sub NewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click
+        lvBleCommands.Items.Clear()
+        lvLeds.Items.Clear()
+        lvColorLeds.Items.Clear()
+        DisableAllParamControls()
+        sFileName = Nothing
+        sFileNameShort = Nothing
+        Me.Text = "BLE Editor"
+        btnAddNew.Enabled = True
+        SaveAsToolStripMenuItem.Enabled = True
+    End Sub
+
+    Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
+        If IsNothing(sFileName) Then
+            SaveAsToolStripMenuItem.PerformClick()
+        Else
+            Me.SaveBleFile(sFileName)
+        End If
+    End Sub
+
+    Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
+        Me.SaveFileDialog1.Filter = "*.ble|*.ble"
+        Me.SaveFileDialog1.FileName = ""
+        If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Me.SaveBleFile(Me.SaveFileDialog1.FileName)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Writes the layout LoadBleFile reads: the version word, then each row's command ID (its Tag)
+    ''' and parameters (columns 2 onward), each a little-endian Int32. When a value is empty or not
+    ''' a number, a message names it and nothing is written.
+    ''' </summary>
+    Sub SaveBleFile(ByVal sPathToFile As String)
+        Dim arrValues As New List(Of Integer)
+        Dim nValue As Integer
+
+        If Not Integer.TryParse(tbVersion.Text, nValue) Then
+            MsgBox("Version is not a number", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        arrValues.Add(nValue)
+
+        For Each lvi As ListViewItem In lvBleCommands.Items
+            arrValues.Add(CInt(lvi.Tag))
+            For i As Integer = 2 To lvi.SubItems.Count - 1
+                If Not Integer.TryParse(lvi.SubItems(i).Text, nValue) Then
+                    MsgBox("Row " & lvi.Text & ": param" & (i - 1) & " is not a number", MsgBoxStyle.Exclamation)
+                    Exit Sub
+                End If
+                arrValues.Add(nValue)
+            Next
+        Next
+
+        Try
+            Using binWrite As New BinaryWriter(New FileStream(sPathToFile, FileMode.Create))
+                For Each nValue In arrValues
+                    binWrite.Write(nValue)
+                Next
+            End Using
+        Catch ex As Exception
+            MsgBox("File is locked by enather process", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End Try
+
+        sFileName = sPathToFile
+        Dim file As New FileInfo(sPathToFile)
+        sFileNameShort = file.Name.Replace(file.Extension, "")
+        Me.Text = "BLE Editor : File Version: " & arrValues(0) & "  " & sFileNameShort & ".ble"
+        SaveToolStripMenuItem.Enabled = True
+    End Sub
+
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
+    Private Sub InfoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InfoToolStripMenuItem.Click
+        MsgBox("BLE Editor" & vbCrLf & ToolStripStatusLabel1.Text, MsgBoxStyle.Information, "BLE Editor")
     End Sub
 
 End Class

@@ -36,6 +36,27 @@ Public Module FormTestSteps
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' Runs action and closes each message box that it shows, as a user answering OK; returns how
+    ''' many it showed.
+    ''' </summary>
+    Public Function AnswerMessageBoxes(ByVal action As Action) As Integer
+        Dim nShown As Integer = 0
+        Using timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick, Sub()
+                                       For Each dialog As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                           If Not TypeOf dialog Is BLEEditorForm Then
+                                               nShown += 1
+                                               dialog.Close()
+                                           End If
+                                       Next
+                                   End Sub
+            timer.Start()
+            action()
+        End Using
+        Return nShown
+    End Function
+
     Public Function RowTexts(ByVal form As BLEEditorForm, ByVal nIndex As Integer) As String()
         Dim lvi As ListViewItem = form.lvBleCommands.Items(nIndex)
         Return Enumerable.Range(0, lvi.SubItems.Count).Select(Function(i) lvi.SubItems(i).Text).ToArray()
@@ -130,6 +151,66 @@ Public Class StartAndRowsTests
             Assert.Equal(2, form.lvBleCommands.Items.Count)
             Assert.True(form.lvBleCommands.Items(1).Selected)
         End Using
+    End Sub
+
+End Class
+
+Public Class FileMenuTests
+
+    <Fact>
+    Public Sub NewThenBuiltScriptSavesAndOpensAgain()
+        Dim sPath As String = WriteBle(2, {3, 100})
+        Dim sSaved As String = Path.ChangeExtension(WriteBle(0), ".ble")
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sPath)
+            form.NewToolStripMenuItem.PerformClick()
+            Assert.Equal(0, form.lvBleCommands.Items.Count)
+            Assert.Equal(0, form.lvLeds.Items.Count + form.lvColorLeds.Items.Count)
+            Assert.Equal("BLE Editor", form.Text)
+            Assert.True(form.SaveAsToolStripMenuItem.Enabled)
+
+            form.cbCommand.SelectedItem = "02 - Change 1 LED"
+            form.btnAddNew.PerformClick()
+            form.lvBleCommands.Items(0).SubItems(2).Text = "4"
+            form.lvBleCommands.Items(0).SubItems(3).Text = "60"
+            form.SaveBleFile(sSaved)
+            Assert.Contains(Path.GetFileName(sSaved), form.Text)
+        End Using
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sSaved)
+            Assert.Equal({"1", "02 - Change 1 LED", "4", "60"}, RowTexts(form, 0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsThenSaveWriteWhatOpenReads()
+        Dim sPath As String = WriteBle(7, {2, 5, 100}, {6, 1, 255, 0, 0, 300, 0}, {1}, {5, 3, 2})
+        Dim sSaved As String = Path.ChangeExtension(sPath, ".copy.ble")
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sPath)
+            form.SaveBleFile(sSaved)
+            Assert.Equal(File.ReadAllBytes(sPath), File.ReadAllBytes(sSaved))
+
+            form.lvBleCommands.Items(1).SubItems(3).Text = "128"
+            form.SaveToolStripMenuItem.PerformClick()
+        End Using
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sSaved)
+            Assert.Equal({"2", "06 - Color fade", "1", "128", "0", "0", "300", "0"}, RowTexts(form, 1))
+            Assert.Equal(4, form.lvBleCommands.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmptyParameterIsNotWritten()
+        Dim sPath As String = WriteBle(1, {3, 100})
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sPath)
+            form.cbCommand.SelectedItem = "04 - Blink"
+            Dim nShown As Integer = AnswerMessageBoxes(Sub() form.SaveToolStripMenuItem.PerformClick())
+            Assert.Equal(1, nShown)
+        End Using
+        Assert.Equal(File.ReadAllBytes(WriteBle(1, {3, 100})), File.ReadAllBytes(sPath))
     End Sub
 
 End Class
