@@ -117,7 +117,7 @@ Partial Public Class BLEEditorForm
         lvBleCommands.Items.Clear()
         lvLeds.Items.Clear()
         lvColorLeds.Items.Clear()
-        DisableAllParamControls()
+        lvBleCommands_SelectedIndexChanged(lvBleCommands, EventArgs.Empty)
         sFileName = Nothing
         sFileNameShort = Nothing
         Me.Text = "BLE Editor"
@@ -191,6 +191,73 @@ Partial Public Class BLEEditorForm
 
     Private Sub InfoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InfoToolStripMenuItem.Click
         MsgBox("BLE Editor" & vbCrLf & ToolStripStatusLabel1.Text, MsgBoxStyle.Information, "BLE Editor")
+    End Sub
+
+    ''' <summary>
+    ''' An edit in the field of parameter N goes at once into column N + 1 of the selected row. A
+    ''' disabled field is the editor being cleared, which leaves the rows alone.
+    ''' </summary>
+    Private Sub tbP_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbP1.TextChanged, tbP2.TextChanged, tbP3.TextChanged, tbP4.TextChanged, tbP5.TextChanged, tbP6.TextChanged
+        Dim tbParam As TextBox = CType(sender, TextBox)
+        If Not tbParam.Enabled OrElse lvBleCommands.SelectedItems.Count = 0 Then Return
+        Dim nColumn As Integer = CInt(tbParam.Name.Substring(3)) + 1
+        Dim lvi As ListViewItem = lvBleCommands.SelectedItems(0)
+        If lvi.SubItems.Count > nColumn Then lvi.SubItems(nColumn).Text = tbParam.Text
+    End Sub
+
+    ''' <summary>
+    ''' Opens the colour dialog on the colour in p2, p3 and p4 (R, G, B) when they hold one.
+    ''' </summary>
+    Private Sub btnColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnColor.Click
+        Try
+            ColorDialog1.Color = Color.FromArgb(CInt(tbP2.Text), CInt(tbP3.Text), CInt(tbP4.Text))
+        Catch ex As Exception
+        End Try
+        If ColorDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Me.SetColorParams(ColorDialog1.Color)
+        End If
+    End Sub
+
+    Sub SetColorParams(ByVal clr As Color)
+        tbP2.Text = clr.R
+        tbP3.Text = clr.G
+        tbP4.Text = clr.B
+    End Sub
+
+    Private Sub btnMoveUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveUp.Click
+        MoveItem(-1)
+    End Sub
+
+    Private Sub btnMoveDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDown.Click
+        MoveItem(1)
+    End Sub
+
+    ''' <summary>
+    ''' The selected row trades places with the row nStep away and stays selected. Nothing moves
+    ''' past either end.
+    ''' </summary>
+    Private Sub MoveItem(ByVal nStep As Integer)
+        If lvBleCommands.SelectedItems.Count = 0 Then Return
+        Dim lvi As ListViewItem = lvBleCommands.SelectedItems(0)
+        Dim nIndex As Integer = lvi.Index + nStep
+        If nIndex < 0 OrElse nIndex >= lvBleCommands.Items.Count Then Return
+
+        lvBleCommands.Items.Remove(lvi)
+        lvBleCommands.Items.Insert(nIndex, lvi)
+        SelectItem(lvi)
+    End Sub
+
+    Private Sub btnDeleteAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteAll.Click
+        lvBleCommands.Items.Clear()
+        lvBleCommands_SelectedIndexChanged(lvBleCommands, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Starts the drag that lvBleCommands_DragOver and lvBleCommands_DragDrop handle: a plain drag
+    ''' moves the row, a drag with Ctrl copies it.
+    ''' </summary>
+    Private Sub lvBleCommands_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles lvBleCommands.ItemDrag
+        lvBleCommands.DoDragDrop(e.Item, DragDropEffects.Move Or DragDropEffects.Copy)
     End Sub
 
 End Class

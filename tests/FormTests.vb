@@ -214,3 +214,83 @@ Public Class FileMenuTests
     End Sub
 
 End Class
+
+Public Class RowEditingTests
+
+    <Fact>
+    Public Sub EditedParameterLandsInRowAndSurvivesSelection()
+        Dim sPath As String = WriteBle(1, {4, 7, 40, 300}, {3, 200})
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sPath)
+            form.tbP2.Text = "75"
+            Assert.Equal({"1", "04 - Blink", "7", "75", "300"}, RowTexts(form, 0))
+            SelectRow(form, 1)
+            Assert.Equal("200", form.tbP1.Text)
+            Assert.Equal({"1", "04 - Blink", "7", "75", "300"}, RowTexts(form, 0))
+            form.btnDeleteAll.PerformClick()
+            Assert.Equal(0, form.lvBleCommands.Items.Count)
+            Assert.Equal("", form.tbP1.Text)
+            Assert.False(form.tbP1.Enabled OrElse form.btnDelete.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckedSkeepCommandsSetRepeatLines()
+        Dim sPath As String = WriteBle(1, {2, 5, 100}, {3, 200}, {5, 0, 2})
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sPath)
+            SelectRow(form, 2)
+            Assert.Equal(2, form.lvSkeepCommands.Items.Count)
+            form.lvSkeepCommands.Items(0).Checked = True
+            Assert.Equal("3", RowTexts(form, 2)(2))
+            form.lvSkeepCommands.Items(1).Checked = True
+            Assert.Equal("5", RowTexts(form, 2)(2))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ColorSetsRgbParameters()
+        Dim sPath As String = WriteBle(1, {7, 1, 0, 0, 0})
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sPath)
+            Assert.True(form.btnColor.Enabled)
+            form.SetColorParams(Color.FromArgb(10, 20, 30))
+            Assert.Equal({"1", "07 - Fade all color IC", "1", "10", "20", "30"}, RowTexts(form, 0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MoveUpAndDownStopAtTheEnds()
+        Dim sPath As String = WriteBle(1, {3, 100}, {3, 200}, {3, 300})
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sPath)
+            form.btnMoveUp.PerformClick()
+            Assert.Equal("100", RowTexts(form, 0)(2))
+            form.btnMoveDown.PerformClick()
+            Assert.Equal({"1", "03 - Wait", "200"}, RowTexts(form, 0))
+            Assert.Equal({"2", "03 - Wait", "100"}, RowTexts(form, 1))
+            Assert.True(form.lvBleCommands.Items(1).Selected)
+            Assert.Equal("100", form.tbP1.Text)
+            form.btnMoveDown.PerformClick()
+            form.btnMoveDown.PerformClick()
+            Assert.Equal({"3", "03 - Wait", "100"}, RowTexts(form, 2))
+            Assert.True(form.lvBleCommands.Items(2).Selected)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CopyThenPasteInsertsBeforeSelectedRow()
+        Dim sPath As String = WriteBle(1, {4, 7, 40, 300}, {3, 200})
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(sPath)
+            form.CopyToolStripMenuItem.PerformClick()
+            SelectRow(form, 1)
+            form.PasteToolStripMenuItem.PerformClick()
+            Assert.Equal(3, form.lvBleCommands.Items.Count)
+            Assert.Equal({"2", "04 - Blink", "7", "40", "300"}, RowTexts(form, 1))
+            Assert.Equal(4, form.lvBleCommands.Items(1).Tag)
+            Assert.Equal({"3", "03 - Wait", "200"}, RowTexts(form, 2))
+        End Using
+    End Sub
+
+End Class
