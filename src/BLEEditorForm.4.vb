@@ -324,7 +324,7 @@ Partial Public Class BLEEditorForm
                 For i = 0 To lvi.Index - 1
                     itm = lvSkeepCommands.Items.Add(lvBleCommands.Items().Item(i).Text)
                     itm.Tag = lvBleCommands.Items().Item(i).Tag
-                    itm.SubItems.Add(lvBleCommands.Items().Item(i).SubItems(1))
+                    itm.SubItems.Add(lvBleCommands.Items().Item(i).SubItems(1).Text)
                 Next
                 AddHandler lvSkeepCommands.ItemCheck, AddressOf Me.lvSkeepCommands_ItemCheck
                 AddHandler lvSkeepCommands.ItemChecked, AddressOf Me.lvSkeepCommands_ItemChecked

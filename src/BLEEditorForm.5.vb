@@ -711,6 +711,7 @@ Partial Public Class BLEEditorForm
         Next
 
         btnPlay.Enabled = True
+        btnStop.Enabled = False
         WriteSpecialTrace("--- End Play ---", Color.Green)
 
         AddHandler lvBleCommands.SelectedIndexChanged, AddressOf lvBleCommands_SelectedIndexChanged

@@ -41,9 +41,9 @@ Partial Public Class BLEEditorForm
         tbDisplayLedId.Text = xmlElementDisplay_.InnerText
 
         xmlElementJoyBarMode_ = xmlNode_.Item("JoyBarMode")
-        sJoyBarMode_ = xmlElementJoyBarMode_.Attributes.Item("Mode").Value
-        cbJoyBarMode1.Tag = xmlElementJoyBarMode_.Attributes.Item("Mode")
-        cbJoyBarMode2.Tag = xmlElementJoyBarMode_.Attributes.Item("Mode")
+        sJoyBarMode_ = xmlElementJoyBarMode_.Attributes("Mode").Value
+        cbJoyBarMode1.Tag = xmlElementJoyBarMode_.Attributes("Mode")
+        cbJoyBarMode2.Tag = xmlElementJoyBarMode_.Attributes("Mode")
 
         xmlElementP1_ = xmlElementJoyBarMode_.Item("p1")
         xmlElementP2_ = xmlElementJoyBarMode_.Item("p2")
@@ -57,6 +57,12 @@ Partial Public Class BLEEditorForm
         ' between skips setXmlNodes, so loading does not write back into the document.
         bLoad_ = True
 
+        ' Both modes' boxes are tied to the shared p1/p2 elements, so a box keeps its element
+        ' when the mode is switched after loading.
+        tbJoyBarOneLedId.Tag = xmlElementP1_
+        tbJoyBarTopLedId.Tag = xmlElementP1_
+        tbJoyBarBottomLedId.Tag = xmlElementP2_
+
         ' A Mode value other than "1" or "2" leaves the check boxes and LED boxes as they were for
         ' the previous model.
         If sJoyBarMode_.Equals("1") Then
@@ -65,7 +71,6 @@ Partial Public Class BLEEditorForm
             cbJoyBarMode2.Checked = False
 
             tbJoyBarOneLedId.Enabled = True
-            tbJoyBarOneLedId.Tag = xmlElementP1_
             tbJoyBarOneLedId.Text = xmlElementP1_.InnerText
 
             tbJoyBarTopLedId.Enabled = False
@@ -80,10 +85,8 @@ Partial Public Class BLEEditorForm
             cbJoyBarMode2.Checked = True
             cbJoyBarMode1.Checked = False
 
-            tbJoyBarTopLedId.Tag = xmlElementP1_
             tbJoyBarTopLedId.Text = xmlElementP1_.InnerText
 
-            tbJoyBarBottomLedId.Tag = xmlElementP2_
             tbJoyBarBottomLedId.Text = xmlElementP2_.InnerText
 
             tbJoyBarTopLedId.Enabled = True
@@ -114,9 +117,9 @@ Partial Public Class BLEEditorForm
 
         xmlElementKeyBoardMode_ = xmlNode_.Item("KeyBoardMode")
 
-        cbKeyboardMode1.Tag = xmlElementKeyBoardMode_.Attributes.Item("Mode")
-        cbKeyboardMode2.Tag = xmlElementKeyBoardMode_.Attributes.Item("Mode")
-        cbKeyboardMode3.Tag = xmlElementKeyBoardMode_.Attributes.Item("Mode")
+        cbKeyboardMode1.Tag = xmlElementKeyBoardMode_.Attributes("Mode")
+        cbKeyboardMode2.Tag = xmlElementKeyBoardMode_.Attributes("Mode")
+        cbKeyboardMode3.Tag = xmlElementKeyBoardMode_.Attributes("Mode")
 
         xmlElementP1_ = xmlElementKeyBoardMode_.Item("p1")
         xmlElementP2_ = xmlElementKeyBoardMode_.Item("p2")
@@ -137,7 +140,7 @@ Partial Public Class BLEEditorForm
         RemoveHandler cbKeyboardMode3.CheckedChanged, AddressOf cbKeyboardMode3_CheckedChanged
         bLoad_ = True
 
-        sKeyboardMode_ = xmlElementKeyBoardMode_.Attributes.Item("Mode").Value
+        sKeyboardMode_ = xmlElementKeyBoardMode_.Attributes("Mode").Value
 
         If sKeyboardMode_ = "1" Then
 

@@ -260,4 +260,40 @@ Partial Public Class BLEEditorForm
         lvBleCommands.DoDragDrop(e.Item, DragDropEffects.Move Or DragDropEffects.Copy)
     End Sub
 
+    Private Sub cmbModel_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbModel.SelectedIndexChanged
+        LoadModel(cmbModel.Text)
+    End Sub
+
+    Private Sub btnAddNewModel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddNewModel.Click
+        Me.AddNewModel(InputBox("Name of the new telephone model:", "BLE Editor"))
+    End Sub
+
+    ''' <summary>
+    ''' Adds a model with every element and attribute that LoadModel reads, then lists and chooses
+    ''' it. Modes start at 1, the colour LEDs at their defaults 1 and 2, the other LED ids empty. An
+    ''' empty name (also a cancelled InputBox) adds nothing.
+    ''' </summary>
+    Sub AddNewModel(ByVal sName As String)
+        If sName.Length = 0 Then Return
+        Dim xmlDoc_ As XmlDocument = btnAddNewModel.Tag
+        Dim xmlModel As XmlElement = xmlDoc_.CreateElement("Model")
+        xmlModel.SetAttribute("Name", sName)
+        xmlModel.InnerXml = "<Display /><JoyBarMode Mode=""1""><p1 /><p2 /></JoyBarMode><SoftBar /><ColorMusic /><BackLines /><SoftKeys />" &
+            "<KeyBoardMode Mode=""1""><p1 /><p2 /></KeyBoardMode><ColorLeft>1</ColorLeft><ColorRight>2</ColorRight>"
+        xmlDoc_.Item("Models").AppendChild(xmlModel)
+        cmbModel.SelectedIndex = cmbModel.Items.Add(sName)
+    End Sub
+
+    Private Sub btnSaveConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveConfig.Click
+        CType(btnAddNewModel.Tag, XmlDocument).Save(CStr(btnSaveConfig.Tag))
+    End Sub
+
+    Private Sub btnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSet.Click
+        SetDefault(True)
+    End Sub
+
+    Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
+        SetDefault()
+    End Sub
+
 End Class

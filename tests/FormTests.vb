@@ -294,3 +294,95 @@ Public Class RowEditingTests
     End Sub
 
 End Class
+
+Public Class ModelAndPlayTests
+
+    Private Shared ReadOnly sModels As String = Path.Combine(Application.StartupPath, "ModelsDb.xml")
+
+    Private Shared Function CountOf(ByVal sText As String, ByVal sPart As String) As Integer
+        Return (sText.Length - sText.Replace(sPart, "").Length) \ sPart.Length
+    End Function
+
+    <Fact>
+    Public Sub ChosenModelFillsLedBoxes()
+        File.WriteAllText(sModels, "<Models><Model Name=""M""><Display>5</Display><JoyBarMode Mode=""2""><p1>3</p1><p2>4</p2></JoyBarMode>" &
+            "<SoftBar>6</SoftBar><ColorMusic /><BackLines /><SoftKeys /><KeyBoardMode Mode=""3""><p1>8</p1><p2 /></KeyBoardMode>" &
+            "<ColorLeft>1</ColorLeft><ColorRight>2</ColorRight></Model></Models>")
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(WriteBle(1, {2, 5, 100}))
+            form.cmbModel.SelectedItem = "M"
+            Assert.Equal({"5", "3", "4", "6", "8"}, {form.tbDisplayLedId.Text, form.tbJoyBarTopLedId.Text, form.tbJoyBarBottomLedId.Text, form.tbSoftBarLedId.Text, form.tbM3OneLedId.Text})
+            Assert.True(form.cbJoyBarMode2.Checked AndAlso form.cbKeyboardMode3.Checked)
+            Assert.False(form.tbJoyBarOneLedId.Enabled OrElse form.tbM1TopLedId.Enabled)
+            Assert.Equal("Display", form.lvLeds.Items(0).SubItems(1).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewModelEditedAndSavedComesBackAfterRestart()
+        File.Delete(sModels)
+        Using form As BLEEditorForm = ShowForm()
+            form.AddNewModel("")
+            Assert.Equal(0, form.cmbModel.Items.Count)
+            form.AddNewModel("Phone A")
+            Assert.Equal("Phone A", form.cmbModel.Text)
+            Assert.Equal({"1", "2"}, {form.tbColorLeftLedId.Text, form.tbColorRightLedId.Text})
+            form.tbDisplayLedId.Text = "9"
+            form.cbJoyBarMode2.Checked = True
+            form.tbJoyBarTopLedId.Text = "3"
+            form.btnSaveConfig.PerformClick()
+        End Using
+        Using form As BLEEditorForm = ShowForm()
+            Assert.Equal({"Phone A"}, form.cmbModel.Items.Cast(Of String))
+            form.cmbModel.SelectedIndex = 0
+            Assert.Equal({"9", "3"}, {form.tbDisplayLedId.Text, form.tbJoyBarTopLedId.Text})
+            Assert.True(form.cbJoyBarMode2.Checked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AllOnAndAllOffLightAndDarkenEveryLed()
+        Using form As BLEEditorForm = ShowForm()
+            form.btnSet.PerformClick()
+            Assert.Equal({0, 0, 0}, {form.btnDisplay.BackColor.A, form.b12.BackColor.A, form.bSR4.BackColor.A})
+            form.btnReset.PerformClick()
+            Assert.Equal({255, 255, 255}, {form.btnDisplay.BackColor.A, form.b12.BackColor.A, form.bSR4.BackColor.A})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PlayLightsTheMappedLeds()
+        File.Delete(sModels)
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(WriteBle(1, {2, 5, 100}, {4, 6, 50, 100}, {6, 1, 255, 0, 0, 100, 0}))
+            form.AddNewModel("Phone A")
+            form.tbDisplayLedId.Text = "5"
+            form.tbSoftBarLedId.Text = "6"
+            form.btnPlay.PerformClick()
+            Assert.Equal(0, form.btnDisplay.BackColor.A)
+            Assert.InRange(CInt(form.btnSoftKeysBar.BackColor.A), 100, 160)
+            Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), form.btnColorLeft.BackColor.ToArgb())
+            Assert.Contains("06 - Color fade ( Color LED ID = 1 ; R = 255", form.rtbLog.Text)
+            Assert.False(form.btnStop.Enabled)
+            Assert.True(form.btnPlay.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RepeatPlaysItsBlockAgainUnlessSkeeped()
+        File.Delete(sModels)
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(WriteBle(1, {2, 5, 100}, {3, 10}, {5, 3, 1}))
+            form.AddNewModel("Phone A")
+            form.btnPlay.PerformClick()
+            Assert.Equal(1, CountOf(form.rtbLog.Text, "03 - Wait ( Time ms = 10 )"))
+
+            form.btnClearLog.PerformClick()
+            form.chbSkeepRepeat.Checked = False
+            form.btnPlay.PerformClick()
+            Assert.Equal(2, CountOf(form.rtbLog.Text, "03 - Wait ( Time ms = 10 )"))
+            Assert.Equal(1, CountOf(form.rtbLog.Text, "02 - Change 1 LED"))
+        End Using
+    End Sub
+
+End Class
