@@ -82,10 +82,11 @@ Public Class StartAndRowsTests
 
     <Fact>
     Public Sub OpenListsRowsWithNamesAndLeds()
-        Dim sPath As String = WriteBle(3, {2, 5, 100}, {3, 200}, {6, 1, 255, 0, 0, 300, 0}, {15, 1, 2, 3}, {4, 7, 40, 300})
+        Dim sPath As String = WriteBle(3, {2, 5, 100}, {3, 200}, {6, 1, 255, 0, 0, 300, 0}, {15, 1, 2, 3}, {4, 7, 40, 300}, {99})
         Using form As BLEEditorForm = ShowForm()
             form.LoadBleFile(sPath)
-            Assert.Equal(5, form.lvBleCommands.Items.Count)
+            Assert.Equal(6, form.lvBleCommands.Items.Count)
+            Assert.Equal({"6", "", "UNKNOWN!!! Error afrer"}, RowTexts(form, 5))
             Assert.Equal({"1", "02 - Change 1 LED", "5", "100"}, RowTexts(form, 0))
             Assert.Equal({"4", "0F - Fade", "1", "2", "3"}, RowTexts(form, 3))
             Assert.Equal({"5", "04 - Blink", "7", "40", "300"}, RowTexts(form, 4))
