@@ -27,10 +27,11 @@ Partial Public Class BLEEditorForm
 
         ' Color equality also compares the named or system colour state, not only RGB, so a button
         ' with a named colour is not equal to the same RGB made by FromArgb. When it is equal, the
-        ' caller waits the whole period and the fade below then takes a single pass. colorR,
-        ' colorG and colorB must each be 0 to 255 or FromArgb throws.
+        ' caller waits the whole period and the fade below then takes a single pass with no
+        ' pause. colorR, colorG and colorB must each be 0 to 255 or FromArgb throws.
         If bttControl.BackColor = Color.FromArgb(EndR, EndG, EndB) Then
             System.Threading.Thread.Sleep(atimeToSleepInMC)
+            timeToSleepInMC = 0
         End If
 
         Dim removeMax As Integer
@@ -99,9 +100,8 @@ Partial Public Class BLEEditorForm
 
         ' This is the step size per pass. The division is floating point, and the result is
         ' rounded half to even when stored: 200 / (1000 / 100) = 20, while 25 / 10 = 2.5 becomes
-        ' 2. A period of 0 makes the quotient infinite or undefined, and storing that in an
-        ' Integer throws.
-        Dim ras As Integer = (MaxValue / (timeToSleepInMC / 100))
+        ' 2. A period under 100 ms takes a single step.
+        Dim ras As Integer = (MaxValue / (Math.Max(timeToSleepInMC, 100) / 100))
         If ras < 1 Then
             ras = 1
         End If
@@ -110,10 +110,9 @@ Partial Public Class BLEEditorForm
         Dim RemoveMaGOEnd As Boolean
         Dim RemoveMaBLEnd As Boolean
 
-        ' The pause per step is the step count times 10 ms, so a whole fade lasts about the count
-        ' squared times 10 ms. For example, a rise of 200 over a period of 1000 gives ras 20,
-        ' which means 11 passes, a pause of 110 ms each, and about 1210 ms in all.
-        Dim Leep As Integer = countTransactionMAXValue(ras) * 10
+        ' The period is spread over the passes. For example, a rise of 200 over a period of 1000
+        ' gives ras 20, which means 11 passes and a pause of 90 ms each.
+        Dim Leep As Integer = Math.Max(timeToSleepInMC, 0) \ countTransactionMAXValue(ras)
 
         RemoveMaREnd = True
         RemoveMaGOEnd = True
@@ -185,10 +184,11 @@ Partial Public Class BLEEditorForm
             ' Both names refer to the same list, so -1 entries are replaced in place.
             realColorList = colorList
 
-            ' A channel still at -1 is never moved by this loop and is drawn with component 0.
+            ' A channel still at -1 is never moved by this loop. It started at its target, so it is
+            ' drawn with that.
             For i As Integer = 0 To 2
                 If colorList(i) = -1 Then
-                    realColorList(i) = 0
+                    realColorList(i) = {EndR, EndG, EndB}(i)
                 End If
             Next
 
@@ -207,7 +207,7 @@ Partial Public Class BLEEditorForm
     ''' <param name="bttControl">Button for effect</param>
     Public Sub forMinValue(ByVal MinValue As Integer, ByRef bttControl As System.Windows.Forms.Button)
 
-        Dim ras As Integer = (MinValue / (timeToSleepInMC / 100))
+        Dim ras As Integer = (MinValue / (Math.Max(timeToSleepInMC, 100) / 100))
         ' The step is clamped to at least one unit downward so every pass moves. A fall of 200
         ' over a period of 1000 gives -20.
         If ras > -1 Then
@@ -224,7 +224,7 @@ Partial Public Class BLEEditorForm
 
         Dim Leep As Integer
 
-        Leep = countTransactionMINValue(ras) * 10
+        Leep = Math.Max(timeToSleepInMC, 0) \ countTransactionMINValue(ras)
 
         While RemoveMiREnd Or RemoveMiGOEnd Or RemoveMiBLEnd
 

@@ -129,9 +129,9 @@ Partial Public Class BLEEditorForm
 
 
         file = New FileInfo(sPathToFile)
-        ' Removes every occurrence of the extension text, e.g. "show.ble" becomes "show". The
-        ' title adds ".ble" back whatever the real extension was.
-        sFileNameShort = file.Name.Replace(file.Extension, "")
+        ' Drops the extension, e.g. "show.ble" becomes "show". The title adds ".ble" back whatever
+        ' the real extension was.
+        sFileNameShort = Path.GetFileNameWithoutExtension(file.Name)
 
 
         Dim nFileLen As Integer
@@ -193,136 +193,141 @@ Partial Public Class BLEEditorForm
 
         ' Each record is an Int32 command ID followed by a fixed count of Int32 parameters set by
         ' that ID. A record cut short at the end of the file makes ReadInt32 throw
-        ' EndOfStreamException.
-        While fileStream.Position <> file.Length
-            cmd = binRead.ReadInt32
+        ' EndOfStreamException, and the file is closed before that goes on to the caller.
+        Try
+            While fileStream.Position <> file.Length
+                cmd = binRead.ReadInt32
 
-            n_i += 1
+                n_i += 1
 
-            lvi = lvBleCommands.Items.Add(n_i)
-            ' The raw command ID is kept on the row. Column 0 is only a 1-based row number.
-            lvi.Tag = cmd
-            ' This reopens and parses Commands.xml once per command read.
-            lvi.SubItems.Add(GetCommandNameByID(cmd))
-            ' The read order in each case is the on-disk parameter order and must match the
-            ' writer. The sub-items are added in the same order.
-            Select Case cmd
+                lvi = lvBleCommands.Items.Add(n_i)
+                ' The raw command ID is kept on the row. Column 0 is only a 1-based row number.
+                lvi.Tag = cmd
+                ' This reopens and parses Commands.xml once per command read.
+                lvi.SubItems.Add(GetCommandNameByID(cmd))
+                ' The read order in each case is the on-disk parameter order and must match the
+                ' writer. The sub-items are added in the same order.
+                Select Case cmd
 
-                Case 8 'Change color
-                    LedColor = binRead.ReadInt32
-                    lvi.SubItems.Add(LedColor)
+                    Case 8 'Change color
+                        LedColor = binRead.ReadInt32
+                        lvi.SubItems.Add(LedColor)
 
-                    AddUniqLedId(arrColorLedIDs, LedColor)
+                        AddUniqLedId(arrColorLedIDs, LedColor)
 
-                ' Six words follow. Only the first is recorded as a colour LED.
-                Case 6 'Color fade
-                    LedColor = binRead.ReadInt32
-                    Led2D = binRead.ReadInt32
-                    Led2L = binRead.ReadInt32
-                    LedDimmer = binRead.ReadInt32
-                    Led1L = binRead.ReadInt32
-                    Led1D = binRead.ReadInt32
+                    ' Six words follow. Only the first is recorded as a colour LED.
+                    Case 6 'Color fade
+                        LedColor = binRead.ReadInt32
+                        Led2D = binRead.ReadInt32
+                        Led2L = binRead.ReadInt32
+                        LedDimmer = binRead.ReadInt32
+                        Led1L = binRead.ReadInt32
+                        Led1D = binRead.ReadInt32
 
-                    lvi.SubItems.Add(LedColor)
-                    lvi.SubItems.Add(Led2D)
-                    lvi.SubItems.Add(Led2L)
-                    lvi.SubItems.Add(LedDimmer)
-                    lvi.SubItems.Add(Led1L)
-                    lvi.SubItems.Add(Led1D)
+                        lvi.SubItems.Add(LedColor)
+                        lvi.SubItems.Add(Led2D)
+                        lvi.SubItems.Add(Led2L)
+                        lvi.SubItems.Add(LedDimmer)
+                        lvi.SubItems.Add(Led1L)
+                        lvi.SubItems.Add(Led1D)
 
-                    AddUniqLedId(arrColorLedIDs, LedColor)
-
-
-                Case 5 'freq blink
-                    Led2L = binRead.ReadInt32
-                    Led2D = binRead.ReadInt32
-                    lvi.SubItems.Add(Led2L)
-                    lvi.SubItems.Add(Led2D)
-
-                ' The first of the three words is the LED ID collected below.
-                Case 4 'blink
-                    Led1L = binRead.ReadInt32
-                    Led1D = binRead.ReadInt32
-                    LedDimmer = binRead.ReadInt32
-                    lvi.SubItems.Add(Led1L)
-                    lvi.SubItems.Add(Led1D)
-                    lvi.SubItems.Add(LedDimmer)
-
-                    AddUniqLedId(arrLedIDs, Led1L)
-
-                Case 3 'load num command
-                    nLoad = binRead.ReadInt32
-                    lvi.SubItems.Add(nLoad)
-
-                Case 2 'change 1 led
-                    LedId = binRead.ReadInt32
-                    LedDimmer = binRead.ReadInt32
-                    lvi.SubItems.Add(LedId)
-                    lvi.SubItems.Add(LedDimmer)
-                    AddUniqLedId(arrLedIDs, LedId)
-
-                ' The first of the four words is the colour LED collected below.
-                Case 7 'FADE ALL COLOR IC
-                    ColorLed2D = binRead.ReadInt32
-                    ColorLed2L = binRead.ReadInt32
-                    ColorLed1D = binRead.ReadInt32
-                    ColorLed1L = binRead.ReadInt32
+                        AddUniqLedId(arrColorLedIDs, LedColor)
 
 
-                    lvi.SubItems.Add(ColorLed2D)
-                    lvi.SubItems.Add(ColorLed2L)
-                    lvi.SubItems.Add(ColorLed1D)
-                    lvi.SubItems.Add(ColorLed1L)
+                    Case 5 'freq blink
+                        Led2L = binRead.ReadInt32
+                        Led2D = binRead.ReadInt32
+                        lvi.SubItems.Add(Led2L)
+                        lvi.SubItems.Add(Led2D)
 
-                    AddUniqLedId(arrColorLedIDs, ColorLed2D)
+                    ' The first of the three words is the LED ID collected below.
+                    Case 4 'blink
+                        Led1L = binRead.ReadInt32
+                        Led1D = binRead.ReadInt32
+                        LedDimmer = binRead.ReadInt32
+                        lvi.SubItems.Add(Led1L)
+                        lvi.SubItems.Add(Led1D)
+                        lvi.SubItems.Add(LedDimmer)
 
-                ' Delay has no parameter words.
-                Case 1 'delay
-                    '' nothing to do
+                        AddUniqLedId(arrLedIDs, Led1L)
+
+                    Case 3 'load num command
+                        nLoad = binRead.ReadInt32
+                        lvi.SubItems.Add(nLoad)
+
+                    Case 2 'change 1 led
+                        LedId = binRead.ReadInt32
+                        LedDimmer = binRead.ReadInt32
+                        lvi.SubItems.Add(LedId)
+                        lvi.SubItems.Add(LedDimmer)
+                        AddUniqLedId(arrLedIDs, LedId)
+
+                    ' The first of the four words is the colour LED collected below.
+                    Case 7 'FADE ALL COLOR IC
+                        ColorLed2D = binRead.ReadInt32
+                        ColorLed2L = binRead.ReadInt32
+                        ColorLed1D = binRead.ReadInt32
+                        ColorLed1L = binRead.ReadInt32
 
 
-                Case 14 'goto
-                    ReadedValue = binRead.ReadInt32
-                    lvi.SubItems.Add(ReadedValue)
+                        lvi.SubItems.Add(ColorLed2D)
+                        lvi.SubItems.Add(ColorLed2L)
+                        lvi.SubItems.Add(ColorLed1D)
+                        lvi.SubItems.Add(ColorLed1L)
 
-                Case 13 'if
-                    ReadedValue = binRead.ReadInt32
-                    lvi.SubItems.Add(ReadedValue)
+                        AddUniqLedId(arrColorLedIDs, ColorLed2D)
 
-                Case 12 'if not
-                    ReadedValue = binRead.ReadInt32
-                    lvi.SubItems.Add(ReadedValue)
+                    ' Delay has no parameter words.
+                    Case 1 'delay
+                        '' nothing to do
 
-                Case 10 'random
-                    ReadedValue = binRead.ReadInt32
-                    lvi.SubItems.Add(ReadedValue)
 
-                Case 9 ' vars
-                    ReadedValue = binRead.ReadInt32
-                    Dim ReadedValue2 = binRead.ReadInt32
-                    lvi.SubItems.Add(ReadedValue)
-                    lvi.SubItems.Add(ReadedValue2)
+                    Case 14 'goto
+                        ReadedValue = binRead.ReadInt32
+                        lvi.SubItems.Add(ReadedValue)
 
-                Case 15 'fade
+                    Case 13 'if
+                        ReadedValue = binRead.ReadInt32
+                        lvi.SubItems.Add(ReadedValue)
 
-                    Dim iLed1 As Integer = binRead.ReadInt32
-                    Dim iLed2 As Integer = binRead.ReadInt32
-                    Dim iLedStep As Integer = binRead.ReadInt32
+                    Case 12 'if not
+                        ReadedValue = binRead.ReadInt32
+                        lvi.SubItems.Add(ReadedValue)
 
-                    lvi.SubItems.Add(iLed1)
-                    lvi.SubItems.Add(iLed2)
-                    lvi.SubItems.Add(iLedStep)
+                    Case 10 'random
+                        ReadedValue = binRead.ReadInt32
+                        lvi.SubItems.Add(ReadedValue)
 
-                Case 16 'fade
+                    Case 9 ' vars
+                        ReadedValue = binRead.ReadInt32
+                        Dim ReadedValue2 = binRead.ReadInt32
+                        lvi.SubItems.Add(ReadedValue)
+                        lvi.SubItems.Add(ReadedValue2)
 
-                    Dim iLed1 As Integer = binRead.ReadInt32
-                    lvi.SubItems.Add(iLed1)
-                ' An unknown ID reads no parameter words, so every row after this one is decoded
-                ' from the wrong offset, as the label warns.
-                Case Else
-                    lvi.SubItems.Add("UNKNOWN!!! Error afrer")
-            End Select
-        End While
+                    Case 15 'fade
+
+                        Dim iLed1 As Integer = binRead.ReadInt32
+                        Dim iLed2 As Integer = binRead.ReadInt32
+                        Dim iLedStep As Integer = binRead.ReadInt32
+
+                        lvi.SubItems.Add(iLed1)
+                        lvi.SubItems.Add(iLed2)
+                        lvi.SubItems.Add(iLedStep)
+
+                    Case 16 'fade
+
+                        Dim iLed1 As Integer = binRead.ReadInt32
+                        lvi.SubItems.Add(iLed1)
+                    ' An unknown ID reads no parameter words, so every row after this one is decoded
+                    ' from the wrong offset, as the label warns.
+                    Case Else
+                        lvi.SubItems.Add("UNKNOWN!!! Error afrer")
+                End Select
+            End While
+        Catch
+            binRead.Close()
+            Throw
+        End Try
 
         ' Both LED lists are rebuilt from this load only, in first-use order.
         lvLeds.Items.Clear()

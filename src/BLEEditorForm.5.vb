@@ -99,8 +99,9 @@ Partial Public Class BLEEditorForm
         nAlpha = btn.BackColor.A
 
         ' The step is the alpha change per 100 ms. From 255 to 0 over 1000 ms: 1000 / 100 = 10,
-        ' and -255 / 10 = -25.5. CInt rounds half to even, giving -26.
-        Dim nStep As Integer = CInt((AlpfhaStop - nAlpha) / (TimeToAlpfha / 100))
+        ' and -255 / 10 = -25.5. CInt rounds half to even, giving -26. A time under 100 ms takes
+        ' a single step.
+        Dim nStep As Integer = CInt((AlpfhaStop - nAlpha) / (Math.Max(TimeToAlpfha, 100) / 100))
         ' A span too small for the time rounds to 0. A step of plus or minus 1 keeps the fade loop
         ' moving toward the target. Sign gives 0 when start equals stop, but that case exits just
         ' below.
@@ -643,13 +644,15 @@ Partial Public Class BLEEditorForm
 
         btnPlay.Enabled = False
         btnStop.Enabled = True
+        bStop_ = False
         WriteSpecialTrace("--- Begin Play ---", Color.Green)
 
         Dim nSkeepCount As Integer = -1
         For i As Integer = 0 To lvBleCommands.Items.Count - 1
 
             ' Stop is read only between commands, so the current command, including its delay or
-            ' fade, finishes first. The flag is reset so the next Play starts clean.
+            ' fade, finishes first. The flag is also reset when Play starts, so a Stop during the
+            ' last command does not end the next Play.
             If bStop_ = True Then
                 bStop_ = False
                 Exit For
@@ -698,11 +701,13 @@ Partial Public Class BLEEditorForm
                         ' nSkeepLine is a line total counted from the top of the list, not an
                         ' offset from the REPEAT row. The returned index goes into i and Next adds
                         ' one, so playback resumes at the command after the one whose running
-                        ' total matches.
+                        ' total matches. A total that matches none skips this REPEAT and unsets
+                        ' the counter.
                         i = GetSkeepCommandsCount(CInt(nSkeepLine))
                         If i = -1 Then
                             WriteSpecialTrace("Wrong Skeep Count!!! Command REPEAT - Skeeped!!!", Color.Red)
-                            i += 1
+                            i = lvi.Index
+                            nSkeepCount = 0
                         End If
                     End If
                     nSkeepCount -= 1

@@ -329,7 +329,7 @@ Partial Public Class BLEEditorForm
 
         If IsNothing(xmlElement_) Then Return
 
-        xmlElement_.InnerXml = sender.Text
+        xmlElement_.InnerText = sender.Text
 
     End Sub
 
@@ -530,7 +530,7 @@ Partial Public Class BLEEditorForm
         End Try
     End Sub
     ''' <summary>
-    ''' Disabling the button blocks repeated clicks. bStop_ is set only here.
+    ''' Disabling the button blocks repeated clicks. bStop_ is set to True only here.
     ''' </summary>
     Private Sub btnStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStop.Click
         btnStop.Enabled = False

@@ -180,7 +180,7 @@ Partial Public Class BLEEditorForm
 
         sFileName = sPathToFile
         Dim file As New FileInfo(sPathToFile)
-        sFileNameShort = file.Name.Replace(file.Extension, "")
+        sFileNameShort = Path.GetFileNameWithoutExtension(file.Name)
         Me.Text = "BLE Editor : File Version: " & arrValues(0) & "  " & sFileNameShort & ".ble"
         SaveToolStripMenuItem.Enabled = True
     End Sub

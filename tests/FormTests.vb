@@ -331,12 +331,13 @@ Public Class ModelAndPlayTests
             form.tbDisplayLedId.Text = "9"
             form.cbJoyBarMode2.Checked = True
             form.tbJoyBarTopLedId.Text = "3"
+            form.tbSoftBarLedId.Text = "6 & 7"
             form.btnSaveConfig.PerformClick()
         End Using
         Using form As BLEEditorForm = ShowForm()
             Assert.Equal({"Phone A"}, form.cmbModel.Items.Cast(Of String))
             form.cmbModel.SelectedIndex = 0
-            Assert.Equal({"9", "3"}, {form.tbDisplayLedId.Text, form.tbJoyBarTopLedId.Text})
+            Assert.Equal({"9", "3", "6 & 7"}, {form.tbDisplayLedId.Text, form.tbJoyBarTopLedId.Text, form.tbSoftBarLedId.Text})
             Assert.True(form.cbJoyBarMode2.Checked)
         End Using
     End Sub
@@ -383,6 +384,47 @@ Public Class ModelAndPlayTests
             form.btnPlay.PerformClick()
             Assert.Equal(2, CountOf(form.rtbLog.Text, "03 - Wait ( Time ms = 10 )"))
             Assert.Equal(1, CountOf(form.rtbLog.Text, "02 - Change 1 LED"))
+
+            form.LoadBleFile(WriteBle(1, {2, 5, 100}, {3, 10}, {5, 4, 3}, {3, 20}, {5, 8, 1}))
+            form.btnClearLog.PerformClick()
+            form.btnPlay.PerformClick()
+            Assert.Equal(1, CountOf(form.rtbLog.Text, "Wrong Skeep Count"))
+            Assert.Equal(1, CountOf(form.rtbLog.Text, "03 - Wait ( Time ms = 10 )"))
+            Assert.Equal(2, CountOf(form.rtbLog.Text, "03 - Wait ( Time ms = 20 )"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StopDuringLastCommandLeavesNextPlayWhole()
+        File.Delete(sModels)
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(WriteBle(1, {3, 300}))
+            form.AddNewModel("Phone A")
+            Using timer As New Timer With {.Interval = 50}
+                AddHandler timer.Tick, Sub()
+                                           timer.Stop()
+                                           form.btnStop.PerformClick()
+                                       End Sub
+                timer.Start()
+                form.btnPlay.PerformClick()
+            End Using
+            form.btnClearLog.PerformClick()
+            form.btnPlay.PerformClick()
+            Assert.Equal(1, CountOf(form.rtbLog.Text, "03 - Wait ( Time ms = 300 )"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FadesEndOnTheirTargets()
+        File.Delete(sModels)
+        Using form As BLEEditorForm = ShowForm()
+            form.LoadBleFile(WriteBle(1, {7, 2, 0, 128, 0}, {6, 2, 200, 128, 0, 100, 0}, {4, 5, 40, 0}, {6, 1, 0, 0, 255, 0, 0}))
+            form.AddNewModel("Phone A")
+            form.tbDisplayLedId.Text = "5"
+            form.btnPlay.PerformClick()
+            Assert.Equal(Color.FromArgb(200, 128, 0).ToArgb(), form.btnColorRight.BackColor.ToArgb())
+            Assert.Equal(153, CInt(form.btnDisplay.BackColor.A))
+            Assert.Equal(Color.FromArgb(0, 0, 255).ToArgb(), form.btnColorLeft.BackColor.ToArgb())
         End Using
     End Sub
 
