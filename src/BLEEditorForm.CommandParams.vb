@@ -309,7 +309,7 @@ Partial Public Class BLEEditorForm
                 tbP2.Text = lvi.SubItems(3).Text
                 ToolTip1.SetToolTip(tbP2, ParamsTooltips(1))
                 lP2.Text = ParamsDesc(1)
-                Dim iCount, iCountSelectedParts As Integer
+                Dim iCount As Integer
                 Dim itm As ListViewItem
                 For iCount = lvi.SubItems.Count - 1 To 4 Step -1
                     lvi.SubItems.RemoveAt(iCount)

@@ -106,9 +106,9 @@ Partial Public Class BLEEditorForm
 
         Dim bAlreadyExists As Boolean = False
         For i As Integer = 0 To arrl.Count - 1
-            Dim nIdLoto As Integer = arrl(i)
+            Dim nId As Integer = arrl(i)
 
-            If nIdLoto = nLedId Then
+            If nId = nLedId Then
                 bAlreadyExists = True
                 Exit For
             End If
@@ -133,9 +133,6 @@ Partial Public Class BLEEditorForm
         ' the real extension was.
         sFileNameShort = Path.GetFileNameWithoutExtension(file.Name)
 
-
-        Dim nFileLen As Integer
-        nFileLen = file.Length
 
         Dim fileStream As FileStream
         ' On failure nothing on the form has been changed yet.
@@ -163,31 +160,20 @@ Partial Public Class BLEEditorForm
 
         Dim lvi As ListViewItem
 
-        Dim n_i As Integer = 0
+        Dim nRow As Integer = 0
 
 
         Dim arrLedIDs As New ArrayList
         Dim arrColorLedIDs As New ArrayList
 
         Dim cmd As Integer
-        Dim nLoad As Integer
+        Dim nDelay As Integer
         Dim LedColor As Integer
         Dim LedDimmer As Integer
         Dim LedId As Integer
 
-        Dim Led1R, Led1G, Led1B, Led1D, Led1L As Integer
-        Dim Led2R, Led2G, Led2B, Led2D, Led2L As Integer
-
-        Dim Led1D1, Led1L1, Led1D2, Led1L2 As Integer
-        Dim Led2D1, Led2L1, Led2D2, Led2L2 As Integer
-
-        Dim Led1D3, Led1L3, Led2D3, Led2L3 As Integer
-        Dim Led2D4, Led2L4 As Integer
-
-        Dim ColorLed1D, ColorLed1L, ColorLed2D, ColorLed2L As Integer
-
-        Dim ColorLed1D3, ColorLed1L3, ColorLed2D3, ColorLed2L3 As Integer
-        Dim ColorLed1D4, ColorLed1L4, ColorLed2D4, ColorLed2L4 As Integer
+        Dim nR, nG, nB, nTime, nMode As Integer
+        Dim nLines, nRepeat As Integer
 
         Dim ReadedValue As Integer
 
@@ -198,9 +184,9 @@ Partial Public Class BLEEditorForm
             While fileStream.Position <> file.Length
                 cmd = binRead.ReadInt32
 
-                n_i += 1
+                nRow += 1
 
-                lvi = lvBleCommands.Items.Add(n_i)
+                lvi = lvBleCommands.Items.Add(nRow)
                 ' The raw command ID is kept on the row. Column 0 is only a 1-based row number.
                 lvi.Tag = cmd
                 ' This reopens and parses Commands.xml once per command read.
@@ -218,42 +204,42 @@ Partial Public Class BLEEditorForm
                     ' Six words follow. Only the first is recorded as a colour LED.
                     Case 6 'Color fade
                         LedColor = binRead.ReadInt32
-                        Led2D = binRead.ReadInt32
-                        Led2L = binRead.ReadInt32
-                        LedDimmer = binRead.ReadInt32
-                        Led1L = binRead.ReadInt32
-                        Led1D = binRead.ReadInt32
+                        nR = binRead.ReadInt32
+                        nG = binRead.ReadInt32
+                        nB = binRead.ReadInt32
+                        nTime = binRead.ReadInt32
+                        nMode = binRead.ReadInt32
 
                         lvi.SubItems.Add(LedColor)
-                        lvi.SubItems.Add(Led2D)
-                        lvi.SubItems.Add(Led2L)
-                        lvi.SubItems.Add(LedDimmer)
-                        lvi.SubItems.Add(Led1L)
-                        lvi.SubItems.Add(Led1D)
+                        lvi.SubItems.Add(nR)
+                        lvi.SubItems.Add(nG)
+                        lvi.SubItems.Add(nB)
+                        lvi.SubItems.Add(nTime)
+                        lvi.SubItems.Add(nMode)
 
                         AddUniqLedId(arrColorLedIDs, LedColor)
 
 
                     Case 5 'freq blink
-                        Led2L = binRead.ReadInt32
-                        Led2D = binRead.ReadInt32
-                        lvi.SubItems.Add(Led2L)
-                        lvi.SubItems.Add(Led2D)
+                        nLines = binRead.ReadInt32
+                        nRepeat = binRead.ReadInt32
+                        lvi.SubItems.Add(nLines)
+                        lvi.SubItems.Add(nRepeat)
 
                     ' The first of the three words is the LED ID collected below.
                     Case 4 'blink
-                        Led1L = binRead.ReadInt32
-                        Led1D = binRead.ReadInt32
+                        LedId = binRead.ReadInt32
                         LedDimmer = binRead.ReadInt32
-                        lvi.SubItems.Add(Led1L)
-                        lvi.SubItems.Add(Led1D)
+                        nTime = binRead.ReadInt32
+                        lvi.SubItems.Add(LedId)
                         lvi.SubItems.Add(LedDimmer)
+                        lvi.SubItems.Add(nTime)
 
-                        AddUniqLedId(arrLedIDs, Led1L)
+                        AddUniqLedId(arrLedIDs, LedId)
 
                     Case 3 'load num command
-                        nLoad = binRead.ReadInt32
-                        lvi.SubItems.Add(nLoad)
+                        nDelay = binRead.ReadInt32
+                        lvi.SubItems.Add(nDelay)
 
                     Case 2 'change 1 led
                         LedId = binRead.ReadInt32
@@ -264,18 +250,18 @@ Partial Public Class BLEEditorForm
 
                     ' The first of the four words is the colour LED collected below.
                     Case 7 'FADE ALL COLOR IC
-                        ColorLed2D = binRead.ReadInt32
-                        ColorLed2L = binRead.ReadInt32
-                        ColorLed1D = binRead.ReadInt32
-                        ColorLed1L = binRead.ReadInt32
+                        LedColor = binRead.ReadInt32
+                        nR = binRead.ReadInt32
+                        nG = binRead.ReadInt32
+                        nB = binRead.ReadInt32
 
 
-                        lvi.SubItems.Add(ColorLed2D)
-                        lvi.SubItems.Add(ColorLed2L)
-                        lvi.SubItems.Add(ColorLed1D)
-                        lvi.SubItems.Add(ColorLed1L)
+                        lvi.SubItems.Add(LedColor)
+                        lvi.SubItems.Add(nR)
+                        lvi.SubItems.Add(nG)
+                        lvi.SubItems.Add(nB)
 
-                        AddUniqLedId(arrColorLedIDs, ColorLed2D)
+                        AddUniqLedId(arrColorLedIDs, LedColor)
 
                     ' Delay has no parameter words.
                     Case 1 'delay
