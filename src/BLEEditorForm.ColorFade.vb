@@ -34,16 +34,16 @@ Partial Public Class BLEEditorForm
             timeToSleepInMC = 0
         End If
 
-        Dim removeMax As Integer
-        Dim removeMin As Integer
+        Dim diffMax As Integer
+        Dim diffMin As Integer
 
-        Dim removeFirst As Integer
-        Dim removeTwo As Integer
-        Dim removeThree As Integer
+        Dim diffR As Integer
+        Dim diffG As Integer
+        Dim diffB As Integer
 
-        removeFirst = EndR - StartR
-        removeTwo = EndG - StartG
-        removeThree = EndB - StartB
+        diffR = EndR - StartR
+        diffG = EndG - StartG
+        diffB = EndB - StartB
 
         Dim list As New List(Of Integer)
 
@@ -58,34 +58,34 @@ Partial Public Class BLEEditorForm
         End If
 
         ' The value -1 marks a channel already at its target, so the step loops leave it alone.
-        If removeFirst = 0 Then
+        If diffR = 0 Then
             StartR = -1
         End If
-        If removeTwo = 0 Then
+        If diffG = 0 Then
             StartG = -1
         End If
-        If removeThree = 0 Then
+        If diffB = 0 Then
             StartB = -1
         End If
 
-        list.Add(removeFirst)
-        list.Add(removeTwo)
-        list.Add(removeThree)
+        list.Add(diffR)
+        list.Add(diffG)
+        list.Add(diffB)
 
         list.Sort()
 
-        removeMax = list(list.Count - 1)
+        diffMax = list(list.Count - 1)
 
         ' No channel rises, so the fade runs downward, sized by the largest fall.
-        If removeMax <= 0 Then
-            removeMin = list(0)
+        If diffMax <= 0 Then
+            diffMin = list(0)
 
-            forMinValue(removeMin, bttControl)
+            forMinValue(diffMin, bttControl)
 
         Else
             ' At least one channel rises. Channels that fall are set straight to their target on
             ' the first pass rather than faded.
-            forMaxValue(removeMax, bttControl)
+            forMaxValue(diffMax, bttControl)
         End If
 
     End Sub
@@ -101,9 +101,9 @@ Partial Public Class BLEEditorForm
         ' This is the step size per pass. The division is floating point, and the result is
         ' rounded half to even when stored: 200 / (1000 / 100) = 20, while 25 / 10 = 2.5 becomes
         ' 2. A period under 100 ms takes a single step.
-        Dim ras As Integer = (MaxValue / (Math.Max(timeToSleepInMC, 100) / 100))
-        If ras < 1 Then
-            ras = 1
+        Dim nStep As Integer = (MaxValue / (Math.Max(timeToSleepInMC, 100) / 100))
+        If nStep < 1 Then
+            nStep = 1
         End If
 
         Dim RemoveMaREnd As Boolean
@@ -111,8 +111,8 @@ Partial Public Class BLEEditorForm
         Dim RemoveMaBLEnd As Boolean
 
         ' The period is spread over the passes. For example, a rise of 200 over a period of 1000
-        ' gives ras 20, which means 11 passes and a pause of 90 ms each.
-        Dim Leep As Integer = Math.Max(timeToSleepInMC, 0) \ countTransactionMAXValue(ras)
+        ' gives nStep 20, which means 11 passes and a pause of 90 ms each.
+        Dim nSleep As Integer = Math.Max(timeToSleepInMC, 0) \ countTransactionMAXValue(nStep)
 
         RemoveMaREnd = True
         RemoveMaGOEnd = True
@@ -125,9 +125,9 @@ Partial Public Class BLEEditorForm
                 RemoveMaREnd = False
             Else
                 ' A channel that passes its target is set back to it on the next pass, so one
-                ' frame can show up to ras - 1 beyond the target, never above 255.
+                ' frame can show up to nStep - 1 beyond the target, never above 255.
                 If StartR <> -1 AndAlso StartR <> EndR Then
-                    StartR = StartR + ras
+                    StartR = StartR + nStep
                 Else : RemoveMaREnd = False
                 End If
 
@@ -142,7 +142,7 @@ Partial Public Class BLEEditorForm
                 RemoveMaBLEnd = False
             Else
                 If StartB <> -1 AndAlso StartB <> EndB Then
-                    StartB = StartB + ras
+                    StartB = StartB + nStep
                 Else
                     RemoveMaBLEnd = False
                 End If
@@ -158,7 +158,7 @@ Partial Public Class BLEEditorForm
                 RemoveMaGOEnd = False
             Else
                 If StartG <> -1 AndAlso StartG <> EndG Then
-                    StartG = StartG + ras
+                    StartG = StartG + nStep
                 Else
                     RemoveMaGOEnd = False
                 End If
@@ -175,26 +175,22 @@ Partial Public Class BLEEditorForm
             Application.DoEvents()
 
             Dim colorList As New List(Of Integer)
-            Dim realColorList As New List(Of Integer)
 
             colorList.Add(StartR)
             colorList.Add(StartG)
             colorList.Add(StartB)
 
-            ' Both names refer to the same list, so -1 entries are replaced in place.
-            realColorList = colorList
-
             ' A channel still at -1 is never moved by this loop. It started at its target, so it is
             ' drawn with that.
             For i As Integer = 0 To 2
                 If colorList(i) = -1 Then
-                    realColorList(i) = {EndR, EndG, EndB}(i)
+                    colorList(i) = {EndR, EndG, EndB}(i)
                 End If
             Next
 
-            bttControl.BackColor = Color.FromArgb(realColorList(0), realColorList(1), realColorList(2))
+            bttControl.BackColor = Color.FromArgb(colorList(0), colorList(1), colorList(2))
 
-            System.Threading.Thread.Sleep(Leep)
+            System.Threading.Thread.Sleep(nSleep)
 
         End While
 
@@ -207,11 +203,11 @@ Partial Public Class BLEEditorForm
     ''' <param name="bttControl">Button for effect</param>
     Public Sub forMinValue(ByVal MinValue As Integer, ByRef bttControl As System.Windows.Forms.Button)
 
-        Dim ras As Integer = (MinValue / (Math.Max(timeToSleepInMC, 100) / 100))
+        Dim nStep As Integer = (MinValue / (Math.Max(timeToSleepInMC, 100) / 100))
         ' The step is clamped to at least one unit downward so every pass moves. A fall of 200
         ' over a period of 1000 gives -20.
-        If ras > -1 Then
-            ras = -1
+        If nStep > -1 Then
+            nStep = -1
         End If
 
         Dim RemoveMiREnd As Boolean
@@ -222,9 +218,9 @@ Partial Public Class BLEEditorForm
         RemoveMiGOEnd = True
         RemoveMiBLEnd = True
 
-        Dim Leep As Integer
+        Dim nSleep As Integer
 
-        Leep = Math.Max(timeToSleepInMC, 0) \ countTransactionMINValue(ras)
+        nSleep = Math.Max(timeToSleepInMC, 0) \ countTransactionMINValue(nStep)
 
         While RemoveMiREnd Or RemoveMiGOEnd Or RemoveMiBLEnd
 
@@ -233,7 +229,7 @@ Partial Public Class BLEEditorForm
                 RemoveMiREnd = False
             Else
                 If StartR <> -1 AndAlso StartR <> EndR Then
-                    StartR = StartR + ras
+                    StartR = StartR + nStep
                 Else : RemoveMiREnd = False
                 End If
 
@@ -248,7 +244,7 @@ Partial Public Class BLEEditorForm
                 RemoveMiBLEnd = False
             Else
                 If StartB <> -1 AndAlso StartB <> EndB Then
-                    StartB = StartB + ras
+                    StartB = StartB + nStep
                 Else
                     RemoveMiBLEnd = False
                 End If
@@ -264,7 +260,7 @@ Partial Public Class BLEEditorForm
                 RemoveMiGOEnd = False
             Else
                 If StartG <> -1 AndAlso StartG <> EndG Then
-                    StartG = StartG + ras
+                    StartG = StartG + nStep
                 Else
                     RemoveMiGOEnd = False
                 End If
@@ -279,25 +275,22 @@ Partial Public Class BLEEditorForm
             Application.DoEvents()
 
             Dim colorList As New List(Of Integer)
-            Dim realColorList As New List(Of Integer)
 
             colorList.Add(StartR)
             colorList.Add(StartG)
             colorList.Add(StartB)
 
-            realColorList = colorList
-
             ' A -1 channel never reaches this point, because it is below every target and was set
             ' to that target on the first pass.
             For i As Integer = 0 To 2
                 If colorList(i) = -1 Then
-                    realColorList(i) = 0
+                    colorList(i) = 0
                 End If
             Next
 
-            bttControl.BackColor = Color.FromArgb(realColorList(0), realColorList(1), realColorList(2))
+            bttControl.BackColor = Color.FromArgb(colorList(0), colorList(1), colorList(2))
 
-            System.Threading.Thread.Sleep(Leep)
+            System.Threading.Thread.Sleep(nSleep)
 
         End While
 
@@ -308,7 +301,7 @@ Partial Public Class BLEEditorForm
     ''' the last of which only clears the flags. It leaves the Start and End fields unchanged, and
     ''' it must stay step for step in line with that loop or the pause per step no longer fits.
     ''' </summary>
-    Public Function countTransactionMINValue(ByVal ras As Integer) As Integer
+    Public Function countTransactionMINValue(ByVal nStep As Integer) As Integer
 
         Dim count As Integer = 0
         Dim RemoveMiREnd As Boolean
@@ -318,9 +311,9 @@ Partial Public Class BLEEditorForm
         Dim EndGT As Integer = EndG
         Dim EndBT As Integer = EndB
 
-        Dim endRTT As Integer = StartR
-        Dim endGTT As Integer = StartG
-        Dim endBTT As Integer = StartB
+        Dim startRT As Integer = StartR
+        Dim startGT As Integer = StartG
+        Dim startBT As Integer = StartB
 
         RemoveMiREnd = True
         RemoveMiGOEnd = True
@@ -328,71 +321,55 @@ Partial Public Class BLEEditorForm
 
         While RemoveMiREnd Or RemoveMiGOEnd Or RemoveMiBLEnd
 
-            If endRTT < EndRT Then
-                endRTT = EndRT
+            If startRT < EndRT Then
+                startRT = EndRT
                 RemoveMiREnd = False
             Else
-                If endRTT <> -1 AndAlso endRTT <> EndRT Then
-                    endRTT = endRTT + ras
+                If startRT <> -1 AndAlso startRT <> EndRT Then
+                    startRT = startRT + nStep
                 Else : RemoveMiREnd = False
                 End If
 
-                If endRTT < 0 Then
-                    endRTT = 0
+                If startRT < 0 Then
+                    startRT = 0
                     RemoveMiREnd = False
                 End If
             End If
 
-            If endBTT < EndBT Then
-                endBTT = EndBT
+            If startBT < EndBT Then
+                startBT = EndBT
                 RemoveMiBLEnd = False
             Else
-                If endBTT <> -1 AndAlso endBTT <> EndBT Then
-                    endBTT = endBTT + ras
+                If startBT <> -1 AndAlso startBT <> EndBT Then
+                    startBT = startBT + nStep
                 Else
                     RemoveMiBLEnd = False
                 End If
 
-                If endBTT < 0 Then
-                    endBTT = 0
+                If startBT < 0 Then
+                    startBT = 0
                     RemoveMiBLEnd = False
                 End If
             End If
 
-            If endGTT < EndGT Then
-                endGTT = EndGT
+            If startGT < EndGT Then
+                startGT = EndGT
                 RemoveMiGOEnd = False
             Else
-                If endGTT <> -1 AndAlso endGTT <> EndGT Then
-                    endGTT = endGTT + ras
+                If startGT <> -1 AndAlso startGT <> EndGT Then
+                    startGT = startGT + nStep
                 Else
                     RemoveMiGOEnd = False
                 End If
 
-                If endGTT < 0 Then
-                    endGTT = 0
+                If startGT < 0 Then
+                    startGT = 0
                     RemoveMiGOEnd = False
                 End If
             End If
 
 
             Application.DoEvents()
-
-
-            Dim colorList As New List(Of Integer)
-            Dim realColorList As New List(Of Integer)
-
-            colorList.Add(endRTT)
-            colorList.Add(endGTT)
-            colorList.Add(endBTT)
-
-            realColorList = colorList
-
-            For i As Integer = 0 To 2
-                If colorList(i) = -1 Then
-                    realColorList(i) = 0
-                End If
-            Next
 
 
             count = count + 1
@@ -407,7 +384,7 @@ Partial Public Class BLEEditorForm
     ''' the last of which only clears the flags. It leaves the Start and End fields unchanged, and
     ''' it must stay step for step in line with that loop or the pause per step no longer fits.
     ''' </summary>
-    Public Function countTransactionMAXValue(ByVal ras As Integer) As Integer
+    Public Function countTransactionMAXValue(ByVal nStep As Integer) As Integer
 
 
         Dim count As Integer = 0
@@ -418,9 +395,9 @@ Partial Public Class BLEEditorForm
         Dim EndGT As Integer = EndG
         Dim EndBT As Integer = EndB
 
-        Dim endRTT As Integer = StartR
-        Dim endGTT As Integer = StartG
-        Dim endBTT As Integer = StartB
+        Dim startRT As Integer = StartR
+        Dim startGT As Integer = StartG
+        Dim startBT As Integer = StartB
 
         RemoveMaREnd = True
         RemoveMaGOEnd = True
@@ -428,71 +405,55 @@ Partial Public Class BLEEditorForm
 
         While RemoveMaREnd Or RemoveMaGOEnd Or RemoveMaBLEnd
 
-            If endRTT > EndRT Then
-                endRTT = EndRT
+            If startRT > EndRT Then
+                startRT = EndRT
                 RemoveMaREnd = False
             Else
-                If endRTT <> -1 AndAlso endRTT <> EndRT Then
-                    endRTT = endRTT + ras
+                If startRT <> -1 AndAlso startRT <> EndRT Then
+                    startRT = startRT + nStep
                 Else : RemoveMaREnd = False
                 End If
 
-                If endRTT > 255 Then
-                    endRTT = 255
+                If startRT > 255 Then
+                    startRT = 255
                     RemoveMaREnd = False
                 End If
             End If
 
-            If endBTT > EndBT Then
-                endBTT = EndBT
+            If startBT > EndBT Then
+                startBT = EndBT
                 RemoveMaBLEnd = False
             Else
-                If endBTT <> -1 AndAlso endBTT <> EndBT Then
-                    endBTT = endBTT + ras
+                If startBT <> -1 AndAlso startBT <> EndBT Then
+                    startBT = startBT + nStep
                 Else
                     RemoveMaBLEnd = False
                 End If
 
-                If endBTT > 255 Then
-                    endBTT = 255
+                If startBT > 255 Then
+                    startBT = 255
                     RemoveMaBLEnd = False
                 End If
             End If
 
-            If endGTT > EndGT Then
-                endGTT = EndG
+            If startGT > EndGT Then
+                startGT = EndGT
                 RemoveMaGOEnd = False
             Else
-                If endGTT <> -1 AndAlso endGTT <> EndGT Then
-                    endGTT = endGTT + ras
+                If startGT <> -1 AndAlso startGT <> EndGT Then
+                    startGT = startGT + nStep
                 Else
                     RemoveMaGOEnd = False
                 End If
 
-                If endGTT > 255 Then
-                    endGTT = 255
+                If startGT > 255 Then
+                    startGT = 255
                     RemoveMaGOEnd = False
                 End If
             End If
 
 
             Application.DoEvents()
-
-
-            Dim colorList As New List(Of Integer)
-            Dim realColorList As New List(Of Integer)
-
-            colorList.Add(endRTT)
-            colorList.Add(endGTT)
-            colorList.Add(endBTT)
-
-            realColorList = colorList
-
-            For i As Integer = 0 To 2
-                If colorList(i) = -1 Then
-                    realColorList(i) = 0
-                End If
-            Next
 
 
             count = count + 1

@@ -132,16 +132,16 @@ Partial Public Class BLEEditorForm
     End Sub
 
     ''' <summary>
-    ''' Steps alpha by ras, which is negative, and repaints every button on each pass while keeping
+    ''' Steps alpha by nStep, which is negative, and repaints every button on each pass while keeping
     ''' its own RGB. The last frame is the first value at or below AlpfhaStop, not AlpfhaStop
     ''' itself. Only the 0 floor is enforced, because Color.FromArgb rejects alpha outside 0 to 255.
     ''' </summary>
-    Public Sub SetAlphaToMIN(ByVal timeToTransaction As Integer, ByVal AlpfhaStart As Integer, ByVal AlpfhaStop As Integer, ByRef arrContl As ArrayList, ByVal ras As Integer)
+    Public Sub SetAlphaToMIN(ByVal timeToTransaction As Integer, ByVal AlpfhaStart As Integer, ByVal AlpfhaStop As Integer, ByRef arrContl As ArrayList, ByVal nStep As Integer)
         Dim bContinue As Boolean = True
 
         Do
             If AlpfhaStart > AlpfhaStop Then
-                AlpfhaStart += ras
+                AlpfhaStart += nStep
             Else
                 bContinue = False
             End If
@@ -165,12 +165,12 @@ Partial Public Class BLEEditorForm
     ''' <summary>
     ''' Mirror of SetAlphaToMIN for a rising fade, with a ceiling of 255 instead of a floor of 0.
     ''' </summary>
-    Public Sub SetAlphaToMAX(ByVal timeToTransaction As Integer, ByVal AlpfhaStart As Integer, ByVal AlpfhaStop As Integer, ByRef arrContl As ArrayList, ByVal ras As Integer)
+    Public Sub SetAlphaToMAX(ByVal timeToTransaction As Integer, ByVal AlpfhaStart As Integer, ByVal AlpfhaStop As Integer, ByRef arrContl As ArrayList, ByVal nStep As Integer)
         Dim bContinue As Boolean = True
 
         Do
             If AlpfhaStart < AlpfhaStop Then
-                AlpfhaStart += ras
+                AlpfhaStart += nStep
             Else
                 bContinue = False
             End If
