@@ -106,66 +106,66 @@ Partial Public Class BLEEditorForm
             nStep = 1
         End If
 
-        Dim RemoveMaREnd As Boolean
-        Dim RemoveMaGOEnd As Boolean
-        Dim RemoveMaBLEnd As Boolean
+        Dim bFadeR As Boolean
+        Dim bFadeG As Boolean
+        Dim bFadeB As Boolean
 
         ' The period is spread over the passes. For example, a rise of 200 over a period of 1000
         ' gives nStep 20, which means 11 passes and a pause of 90 ms each.
         Dim nSleep As Integer = Math.Max(timeToSleepInMC, 0) \ countTransactionMAXValue(nStep)
 
-        RemoveMaREnd = True
-        RemoveMaGOEnd = True
-        RemoveMaBLEnd = True
+        bFadeR = True
+        bFadeG = True
+        bFadeB = True
 
-        While RemoveMaREnd Or RemoveMaGOEnd Or RemoveMaBLEnd
+        While bFadeR Or bFadeG Or bFadeB
 
             If StartR > EndR Then
                 StartR = EndR
-                RemoveMaREnd = False
+                bFadeR = False
             Else
                 ' A channel that passes its target is set back to it on the next pass, so one
                 ' frame can show up to nStep - 1 beyond the target, never above 255.
                 If StartR <> -1 AndAlso StartR <> EndR Then
                     StartR = StartR + nStep
-                Else : RemoveMaREnd = False
+                Else : bFadeR = False
                 End If
 
                 If StartR > 255 Then
                     StartR = 255
-                    RemoveMaREnd = False
+                    bFadeR = False
                 End If
             End If
 
             If StartB > EndB Then
                 StartB = EndB
-                RemoveMaBLEnd = False
+                bFadeB = False
             Else
                 If StartB <> -1 AndAlso StartB <> EndB Then
                     StartB = StartB + nStep
                 Else
-                    RemoveMaBLEnd = False
+                    bFadeB = False
                 End If
 
                 If StartB > 255 Then
                     StartB = 255
-                    RemoveMaBLEnd = False
+                    bFadeB = False
                 End If
             End If
 
             If StartG > EndG Then
                 StartG = EndG
-                RemoveMaGOEnd = False
+                bFadeG = False
             Else
                 If StartG <> -1 AndAlso StartG <> EndG Then
                     StartG = StartG + nStep
                 Else
-                    RemoveMaGOEnd = False
+                    bFadeG = False
                 End If
 
                 If StartG > 255 Then
                     StartG = 255
-                    RemoveMaGOEnd = False
+                    bFadeG = False
                 End If
             End If
 
@@ -210,64 +210,64 @@ Partial Public Class BLEEditorForm
             nStep = -1
         End If
 
-        Dim RemoveMiREnd As Boolean
-        Dim RemoveMiGOEnd As Boolean
-        Dim RemoveMiBLEnd As Boolean
+        Dim bFadeR As Boolean
+        Dim bFadeG As Boolean
+        Dim bFadeB As Boolean
 
-        RemoveMiREnd = True
-        RemoveMiGOEnd = True
-        RemoveMiBLEnd = True
+        bFadeR = True
+        bFadeG = True
+        bFadeB = True
 
         Dim nSleep As Integer
 
         nSleep = Math.Max(timeToSleepInMC, 0) \ countTransactionMINValue(nStep)
 
-        While RemoveMiREnd Or RemoveMiGOEnd Or RemoveMiBLEnd
+        While bFadeR Or bFadeG Or bFadeB
 
             If StartR < EndR Then
                 StartR = EndR
-                RemoveMiREnd = False
+                bFadeR = False
             Else
                 If StartR <> -1 AndAlso StartR <> EndR Then
                     StartR = StartR + nStep
-                Else : RemoveMiREnd = False
+                Else : bFadeR = False
                 End If
 
                 If StartR < 0 Then
                     StartR = 0
-                    RemoveMiREnd = False
+                    bFadeR = False
                 End If
             End If
 
             If StartB < EndB Then
                 StartB = EndB
-                RemoveMiBLEnd = False
+                bFadeB = False
             Else
                 If StartB <> -1 AndAlso StartB <> EndB Then
                     StartB = StartB + nStep
                 Else
-                    RemoveMiBLEnd = False
+                    bFadeB = False
                 End If
 
                 If StartB < 0 Then
                     StartB = 0
-                    RemoveMiBLEnd = False
+                    bFadeB = False
                 End If
             End If
 
             If StartG < EndG Then
                 StartG = EndG
-                RemoveMiGOEnd = False
+                bFadeG = False
             Else
                 If StartG <> -1 AndAlso StartG <> EndG Then
                     StartG = StartG + nStep
                 Else
-                    RemoveMiGOEnd = False
+                    bFadeG = False
                 End If
 
                 If StartG < 0 Then
                     StartG = 0
-                    RemoveMiGOEnd = False
+                    bFadeG = False
                 End If
             End If
 
@@ -304,9 +304,9 @@ Partial Public Class BLEEditorForm
     Public Function countTransactionMINValue(ByVal nStep As Integer) As Integer
 
         Dim count As Integer = 0
-        Dim RemoveMiREnd As Boolean
-        Dim RemoveMiGOEnd As Boolean
-        Dim RemoveMiBLEnd As Boolean
+        Dim bFadeR As Boolean
+        Dim bFadeG As Boolean
+        Dim bFadeB As Boolean
         Dim EndRT As Integer = EndR
         Dim EndGT As Integer = EndG
         Dim EndBT As Integer = EndB
@@ -315,56 +315,56 @@ Partial Public Class BLEEditorForm
         Dim startGT As Integer = StartG
         Dim startBT As Integer = StartB
 
-        RemoveMiREnd = True
-        RemoveMiGOEnd = True
-        RemoveMiBLEnd = True
+        bFadeR = True
+        bFadeG = True
+        bFadeB = True
 
-        While RemoveMiREnd Or RemoveMiGOEnd Or RemoveMiBLEnd
+        While bFadeR Or bFadeG Or bFadeB
 
             If startRT < EndRT Then
                 startRT = EndRT
-                RemoveMiREnd = False
+                bFadeR = False
             Else
                 If startRT <> -1 AndAlso startRT <> EndRT Then
                     startRT = startRT + nStep
-                Else : RemoveMiREnd = False
+                Else : bFadeR = False
                 End If
 
                 If startRT < 0 Then
                     startRT = 0
-                    RemoveMiREnd = False
+                    bFadeR = False
                 End If
             End If
 
             If startBT < EndBT Then
                 startBT = EndBT
-                RemoveMiBLEnd = False
+                bFadeB = False
             Else
                 If startBT <> -1 AndAlso startBT <> EndBT Then
                     startBT = startBT + nStep
                 Else
-                    RemoveMiBLEnd = False
+                    bFadeB = False
                 End If
 
                 If startBT < 0 Then
                     startBT = 0
-                    RemoveMiBLEnd = False
+                    bFadeB = False
                 End If
             End If
 
             If startGT < EndGT Then
                 startGT = EndGT
-                RemoveMiGOEnd = False
+                bFadeG = False
             Else
                 If startGT <> -1 AndAlso startGT <> EndGT Then
                     startGT = startGT + nStep
                 Else
-                    RemoveMiGOEnd = False
+                    bFadeG = False
                 End If
 
                 If startGT < 0 Then
                     startGT = 0
-                    RemoveMiGOEnd = False
+                    bFadeG = False
                 End If
             End If
 
@@ -388,9 +388,9 @@ Partial Public Class BLEEditorForm
 
 
         Dim count As Integer = 0
-        Dim RemoveMaREnd As Boolean
-        Dim RemoveMaGOEnd As Boolean
-        Dim RemoveMaBLEnd As Boolean
+        Dim bFadeR As Boolean
+        Dim bFadeG As Boolean
+        Dim bFadeB As Boolean
         Dim EndRT As Integer = EndR
         Dim EndGT As Integer = EndG
         Dim EndBT As Integer = EndB
@@ -399,56 +399,56 @@ Partial Public Class BLEEditorForm
         Dim startGT As Integer = StartG
         Dim startBT As Integer = StartB
 
-        RemoveMaREnd = True
-        RemoveMaGOEnd = True
-        RemoveMaBLEnd = True
+        bFadeR = True
+        bFadeG = True
+        bFadeB = True
 
-        While RemoveMaREnd Or RemoveMaGOEnd Or RemoveMaBLEnd
+        While bFadeR Or bFadeG Or bFadeB
 
             If startRT > EndRT Then
                 startRT = EndRT
-                RemoveMaREnd = False
+                bFadeR = False
             Else
                 If startRT <> -1 AndAlso startRT <> EndRT Then
                     startRT = startRT + nStep
-                Else : RemoveMaREnd = False
+                Else : bFadeR = False
                 End If
 
                 If startRT > 255 Then
                     startRT = 255
-                    RemoveMaREnd = False
+                    bFadeR = False
                 End If
             End If
 
             If startBT > EndBT Then
                 startBT = EndBT
-                RemoveMaBLEnd = False
+                bFadeB = False
             Else
                 If startBT <> -1 AndAlso startBT <> EndBT Then
                     startBT = startBT + nStep
                 Else
-                    RemoveMaBLEnd = False
+                    bFadeB = False
                 End If
 
                 If startBT > 255 Then
                     startBT = 255
-                    RemoveMaBLEnd = False
+                    bFadeB = False
                 End If
             End If
 
             If startGT > EndGT Then
                 startGT = EndGT
-                RemoveMaGOEnd = False
+                bFadeG = False
             Else
                 If startGT <> -1 AndAlso startGT <> EndGT Then
                     startGT = startGT + nStep
                 Else
-                    RemoveMaGOEnd = False
+                    bFadeG = False
                 End If
 
                 If startGT > 255 Then
                     startGT = 255
-                    RemoveMaGOEnd = False
+                    bFadeG = False
                 End If
             End If
 
