@@ -581,24 +581,24 @@ Partial Public Class BLEEditorForm
         Dim iCounter As Integer
         Dim iSum As Integer
         Dim litem As ListViewItem
-        Dim arrCmd As ArrayList
-        Dim arrValue As ArrayList
-        Dim iCml As Integer
+        Dim arrDescriptions As ArrayList
+        Dim arrParams As ArrayList
+        Dim iIdCommand As Integer
 
         iSum = 0
         For iCounter = 0 To lvSkeepCommands.Items.Count - 1
 
             litem = lvSkeepCommands.Items.Item(iCounter)
-            iCml = litem.Tag
+            iIdCommand = litem.Tag
 
             If litem.Checked Then
 
                 iSum = iSum + 1
 
-                arrValue = New ArrayList
-                arrCmd = New ArrayList
-                GetCommandDescriptionByID(iCml, arrValue, arrCmd)
-                iSum = iSum + arrValue.Count
+                arrParams = New ArrayList
+                arrDescriptions = New ArrayList
+                GetCommandDescriptionByID(iIdCommand, arrParams, arrDescriptions)
+                iSum = iSum + arrParams.Count
 
             End If
         Next

@@ -406,10 +406,9 @@ Partial Public Class BLEEditorForm
     ''' selection and the next call's text starts its own line.
     ''' </summary>
     Private Sub WriteSpecialTrace(ByVal strTrace As String, ByVal txtColor As Color)
-        Dim strText As String = strTrace
-        rtbLog.AppendText(strText)
+        rtbLog.AppendText(strTrace)
         rtbLog.SelectionStart = rtbLog.GetFirstCharIndexFromLine(rtbLog.Lines.GetLength(0) - 1)
-        rtbLog.SelectionLength = strText.Length
+        rtbLog.SelectionLength = strTrace.Length
         rtbLog.SelectionColor = txtColor
         rtbLog.AppendText(vbCrLf)
         rtbLog.SelectionLength = 0
@@ -422,16 +421,16 @@ Partial Public Class BLEEditorForm
     ''' without any action.
     ''' </summary>
     Private Sub renderitem(ByVal lvi As ListViewItem, Optional ByVal bSkeepTimeDel As Boolean = False)
-        Dim unk As Object = -1
+        Dim iIdCommand As Object = -1
         Try
-            unk = lvi.Tag
+            iIdCommand = lvi.Tag
         Catch ex As Exception
             Exit Sub
         End Try
 
         Dim nSpeed As Integer = 1
 
-        Select Case unk
+        Select Case iIdCommand
             Case 3
                 Dim nDelay As Integer = CInt(lvi.SubItems(2).Text)
                 If bSkeepTimeDel = False Then
@@ -461,13 +460,13 @@ Partial Public Class BLEEditorForm
                         Call SetAlpfha(arrButtons, nAlpha, nTime)
                     End If
                 Else
-                    Call DeviceWorker1(nDevice, nLight)
+                    Call SetLedLight(nDevice, nLight)
                 End If
 
             Case 2
                 Dim nDevice As Integer = CInt(lvi.SubItems(2).Text)
                 Dim nLight As Integer = CInt(lvi.SubItems(3).Text)
-                Call DeviceWorker1(nDevice, nLight)
+                Call SetLedLight(nDevice, nLight)
 
             Case 6
                 Dim nDevice As Integer = CInt(lvi.SubItems(2).Text)
@@ -504,13 +503,13 @@ Partial Public Class BLEEditorForm
 
                     If arrButtons.Count > 0 Then
                         Dim btn As Button = CType(arrButtons(0), Button)
-                        Call DeviceWorker2(btn, nR, nG, nB, nMode)
+                        Call SetColorLed(btn, nR, nG, nB, nMode)
                     End If
                 End If
 
             Case 8
                 Dim nDevice As Integer = CInt(lvi.SubItems(2).Text)
-                Call DeviceWorker2_Clear(nDevice)
+                Call ClearColorLed(nDevice)
 
             Case 7
                 Dim nDevice As Integer = CInt(lvi.SubItems(2).Text)
@@ -525,7 +524,7 @@ Partial Public Class BLEEditorForm
 
                 If arrButtons.Count > 0 Then
                     Dim btn As Button = CType(arrButtons(0), Button)
-                    Call DeviceWorker2(btn, nR, nG, nB, -1)
+                    Call SetColorLed(btn, nR, nG, nB, -1)
                 End If
         End Select
     End Sub
@@ -534,7 +533,7 @@ Partial Public Class BLEEditorForm
     ''' Device ids are fixed here, not looked up in the model's XML. 1, 2 and 3 always clear
     ''' btnColorLeft, btnColorRight and bColor; any other id does nothing.
     ''' </summary>
-    Private Sub DeviceWorker2_Clear(ByVal nDevice As Integer)
+    Private Sub ClearColorLed(ByVal nDevice As Integer)
         Select Case nDevice
             Case 1
                 btnColorLeft.BackColor = Color.FromArgb(255, 0, 0, 0)
@@ -545,24 +544,24 @@ Partial Public Class BLEEditorForm
         End Select
     End Sub
 
-    Private Sub DeviceWorker2(ByVal btn As Button, ByVal nR As Integer, ByVal nG As Integer, ByVal nB As Integer, ByVal unk As Integer)
-        If unk = 0 Then
+    Private Sub SetColorLed(ByVal btn As Button, ByVal nR As Integer, ByVal nG As Integer, ByVal nB As Integer, ByVal nMode As Integer)
+        If nMode = 0 Then
             btn.BackColor = Color.FromArgb(255, nR, nG, nB)
         End If
 
         ' Without timing, mode 1 collapses to its end state: the colour is set and at once
         ' replaced by black, the target that timed mode 1 passes to spillOverColor.
-        If unk = 1 Then
+        If nMode = 1 Then
             btn.BackColor = Color.FromArgb(255, nR, nG, nB)
             btn.BackColor = Color.FromArgb(255, 0, 0, 0)
         End If
 
-        If unk = -1 Then
+        If nMode = -1 Then
             btn.BackColor = Color.FromArgb(255, nR, nG, nB)
         End If
     End Sub
 
-    Private Sub DeviceWorker1(ByVal nDevice As Integer, ByVal nLightPercent As Integer)
+    Private Sub SetLedLight(ByVal nDevice As Integer, ByVal nLightPercent As Integer)
         Dim arrButtons As ArrayList
         ' Same inverse mapping as the fade. The overlay RGB is forced to black, which SetAlpfha
         ' then keeps.
@@ -671,9 +670,9 @@ Partial Public Class BLEEditorForm
             Call renderitem(lvi)
             System.Windows.Forms.Application.DoEvents()
 
-            Dim unk As Object = lvi.Tag
+            Dim iIdCommand As Object = lvi.Tag
 
-            If unk = 5 Then
+            If iIdCommand = 5 Then
                 ' With chbSkeepRepeat checked, REPEAT rows play through without a jump and leave
                 ' the counter untouched.
                 If chbSkeepRepeat.Checked = False Then
@@ -824,12 +823,12 @@ Partial Public Class BLEEditorForm
             XmlConfig.Load(pathConfig)
             ' The root element must be named Commands. Every child must be an element with ID and
             ' Name attributes, and is listed as "ID - Name".
-            Dim PerepheralConfigNode As Xml.XmlElement = XmlConfig.Item("Commands")
+            Dim xmlCommandsNode As Xml.XmlElement = XmlConfig.Item("Commands")
 
-            For h As Integer = 0 To PerepheralConfigNode.ChildNodes.Count - 1
-                Dim SoundNode As Xml.XmlElement = CType(PerepheralConfigNode.ChildNodes.Item(h), Xml.XmlElement)
+            For h As Integer = 0 To xmlCommandsNode.ChildNodes.Count - 1
+                Dim xmlCommandNode As Xml.XmlElement = CType(xmlCommandsNode.ChildNodes.Item(h), Xml.XmlElement)
 
-                Me.cbCommand.Items.Add(SoundNode.Attributes("ID").Value + " - " + SoundNode.Attributes("Name").Value)
+                Me.cbCommand.Items.Add(xmlCommandNode.Attributes("ID").Value + " - " + xmlCommandNode.Attributes("Name").Value)
             Next
         End If
 
@@ -846,19 +845,19 @@ Partial Public Class BLEEditorForm
             XmlModels.XmlResolver = Nothing
             XmlModels.Load(pathModels)
             Me.btnAddNewModel.Tag = XmlModels
-            Dim PerepheralModelsNode As Xml.XmlElement = XmlModels.Item("Models")
+            Dim xmlModelsNode As Xml.XmlElement = XmlModels.Item("Models")
 
-            For h As Integer = 0 To PerepheralModelsNode.ChildNodes.Count - 1
-                Dim SoundNode As Xml.XmlElement = CType(PerepheralModelsNode.ChildNodes.Item(h), Xml.XmlElement)
+            For h As Integer = 0 To xmlModelsNode.ChildNodes.Count - 1
+                Dim xmlModelNode As Xml.XmlElement = CType(xmlModelsNode.ChildNodes.Item(h), Xml.XmlElement)
 
-                Me.cmbModel.Items.Add(SoundNode.Attributes("Name").Value)
+                Me.cmbModel.Items.Add(xmlModelNode.Attributes("Name").Value)
             Next
         Else
             ' With no models file, an empty Models document is written at once, so the saved path
             ' points to an existing file.
             Dim XmlModels As New Xml.XmlDocument
-            Dim PerepheralModelsNode As Xml.XmlElement = XmlModels.CreateElement("Models")
-            XmlModels.AppendChild(PerepheralModelsNode)
+            Dim xmlModelsNode As Xml.XmlElement = XmlModels.CreateElement("Models")
+            XmlModels.AppendChild(xmlModelsNode)
             XmlModels.Save(pathModels)
             Me.btnAddNewModel.Tag = XmlModels
         End If
@@ -867,7 +866,7 @@ Partial Public Class BLEEditorForm
         ' quoted path works and a path with spaces needs no quotes. Load errors are ignored.
         If Command() <> String.Empty Then
             Dim strPath As String = Command()
-            strPath = strPath.Trim(Chr(34))
+            strPath = strPath.Trim(ControlChars.Quote)
             strPath = strPath.Trim()
             Try
                 Call LoadBleFile(strPath)
