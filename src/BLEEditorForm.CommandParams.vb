@@ -1,11 +1,5 @@
 Option Explicit On 
 
-Imports System.IO.Ports
-
-
-Imports System.Threading.Timer
-
-Imports System.Math
 Partial Public Class BLEEditorForm
     Inherits System.Windows.Forms.Form
 
@@ -49,15 +43,15 @@ Partial Public Class BLEEditorForm
         ' Each case reads ParamsDesc and ParamsTooltips by index. The lookup must supply at least
         ' as many entries as that case has parameters.
         tbDescription.Text = GetCommandDescriptionByID(CInt(iIdCommand), ParamsDesc, ParamsTooltips)
-        ' The list is cleared for every command, so only Vector (case 5) leaves entries in it.
+        ' The list is cleared for every command, so only REPEAT (case 5) leaves entries in it.
         lvSkeepCommands.Items.Clear()
 
         ' Sub-item layout: index 0 is the item text, index 1 is copied along with commands for
-        ' Vector, and parameter N sits at index N+1. Each case pads to that layout, loads the
+        ' REPEAT, and parameter N sits at index N+1. Each case pads to that layout, loads the
         ' fields, then trims anything past its last parameter.
         Select Case iIdCommand
             Case 16
-                'Wait(R1)
+                ' Fade LED (LED)
                 'enable params panel
                 tbP1.Enabled = True
 
@@ -78,7 +72,7 @@ Partial Public Class BLEEditorForm
                 Next
                 WriteSpecialTrace(cbCommand.Text & " ( " & ParamsDesc(0) & " = " & lvi.SubItems(2).Text & " )", Color.DarkRed)
             Case 15
-                'Wait_ms(R1)
+                ' Fade (LED 1, LED 2, Step)
                 'enable params panel
                 tbP1.Enabled = True
 
@@ -113,7 +107,7 @@ Partial Public Class BLEEditorForm
                 Next
                 WriteSpecialTrace(cbCommand.Text & " ( " & ParamsDesc(0) & " = " & lvi.SubItems(2).Text & " ; " & ParamsDesc(1) & " = " & lvi.SubItems(3).Text & " ; " & ParamsDesc(2) & " = " & lvi.SubItems(4).Text & " )", Color.DarkRed)
             Case 13
-                ' Tail(R1)  
+                ' If (Value)
                 'enable params panel
                 tbP1.Enabled = True
 
@@ -129,7 +123,7 @@ Partial Public Class BLEEditorForm
                 Next
                 WriteSpecialTrace(cbCommand.Text & " ( " & ParamsDesc(0) & " = " & lvi.SubItems(2).Text & " )", Color.DarkRed)
             Case 14
-                ' Ala(R1) 
+                ' Goto (Line)
                 'enable params panel
                 tbP1.Enabled = True
 
@@ -145,7 +139,7 @@ Partial Public Class BLEEditorForm
                 Next
                 WriteSpecialTrace(cbCommand.Text & " ( " & ParamsDesc(0) & " = " & lvi.SubItems(2).Text & " )", Color.DarkRed)
             Case 12
-                ' Caspla(R1) 
+                ' If not (Value)
                 'enable params panel
                 tbP1.Enabled = True
 
@@ -161,7 +155,7 @@ Partial Public Class BLEEditorForm
                 Next
                 WriteSpecialTrace(cbCommand.Text & " ( " & ParamsDesc(0) & " = " & lvi.SubItems(2).Text & " )", Color.DarkRed)
             Case 10
-                ' TurnOn_2_UDPLed(R1)
+                ' Random (Value)
                 'enable params panel
                 tbP1.Enabled = True
 
@@ -178,7 +172,7 @@ Partial Public Class BLEEditorForm
                 WriteSpecialTrace(cbCommand.Text & " ( " & ParamsDesc(0) & " = " & lvi.SubItems(2).Text & " )", Color.DarkRed)
 
             Case 9
-                'GC_EventPath(@R1,R2)
+                ' Vars (Var, Value)
                 tbP1.Enabled = True
 
                 If lvi.SubItems.Count < 3 Then
@@ -204,7 +198,7 @@ Partial Public Class BLEEditorForm
                 WriteSpecialTrace(cbCommand.Text & " ( " & ParamsDesc(0) & " = " & lvi.SubItems(2).Text & " ; " & ParamsDesc(1) & " = " & lvi.SubItems(3).Text & " )", Color.DarkRed)
 
             Case 3
-                ' GC_EventTopic(R1)
+                ' Wait (Time ms)
                 'enable params panel
                 tbP1.Enabled = True
 
@@ -220,7 +214,7 @@ Partial Public Class BLEEditorForm
                 Next
                 WriteSpecialTrace(cbCommand.Text & " ( " & ParamsDesc(0) & " = " & lvi.SubItems(2).Text & " )", Color.DarkBlue)
             Case 4
-                ' GC_Event(R1,R2,R3)
+                ' Blink (LED ID, Light %, Time ms)
                 'enable params panel
                 tbP1.Enabled = True
 
@@ -255,7 +249,7 @@ Partial Public Class BLEEditorForm
                 WriteSpecialTrace(cbCommand.Text & " ( " & ParamsDesc(0) & " = " & lvi.SubItems(2).Text & " ; " & ParamsDesc(1) & " = " & lvi.SubItems(3).Text & " ; " & ParamsDesc(2) & " = " & lvi.SubItems(4).Text & " )", Color.DarkBlue)
 
             Case 2
-                ' Skeep(R1)
+                ' Change 1 LED (LED ID, Light %)
                 'enable params panel
                 tbP1.Enabled = True
 
@@ -280,7 +274,7 @@ Partial Public Class BLEEditorForm
                 Next
                 WriteSpecialTrace(cbCommand.Text & " ( " & ParamsDesc(0) & " = " & lvi.SubItems(2).Text & " ; " & ParamsDesc(1) & " = " & lvi.SubItems(3).Text & " )", Color.DarkBlue)
             Case 1
-                'Return()
+                ' Delay ()
 
                 Dim y As Integer
                 ' This command has no parameters, so everything from index 2 on is removed and
@@ -291,7 +285,7 @@ Partial Public Class BLEEditorForm
                 WriteSpecialTrace(cbCommand.Text & " ( ) ", Color.DarkBlue)
 
             Case 5
-                'Vector (R1,R2)
+                ' REPEAT (Lines, Repeat)
                 tbP1.Enabled = True
 
                 If lvi.SubItems.Count < 3 Then
@@ -349,7 +343,7 @@ Partial Public Class BLEEditorForm
                 End If
 
             Case 6
-                'UDP_WriteAsciiStr(@R1,R2,R3,R4,@R5,R6)
+                ' Color fade (Color LED ID, R, G, B, Time ms, Mode)
                 btnColor.Enabled = True
                 tbP1.Enabled = True
 
@@ -410,7 +404,7 @@ Partial Public Class BLEEditorForm
                 ParamsDesc(2) & " = " & lvi.SubItems(4).Text & " ; " & ParamsDesc(3) & " = " & lvi.SubItems(5).Text & " ; " &
                 ParamsDesc(4) & " = " & lvi.SubItems(6).Text & " ; " & ParamsDesc(5) & " = " & lvi.SubItems(7).Text & " )", Color.DarkBlue)
             Case 7
-                'UDP_WriteHexStr (@R1,R2,R3,R4,@R5)
+                ' Fade all color IC (Color LED ID, R, G, B)
                 btnColor.Enabled = True
                 tbP1.Enabled = True
 
@@ -455,7 +449,7 @@ Partial Public Class BLEEditorForm
                 WriteSpecialTrace(cbCommand.Text & " ( " & ParamsDesc(0) & " = " & lvi.SubItems(2).Text & " ; " & ParamsDesc(1) & " = " & lvi.SubItems(3).Text & " ; " & ParamsDesc(2) & " = " & lvi.SubItems(4).Text & " ; " & ParamsDesc(3) & " = " & lvi.SubItems(5).Text & " )", Color.DarkBlue)
 
             Case 8
-                ' GC_SetLCDBacklightColor(@R1)
+                ' Change color (Color LED ID)
                 'enable params panel
                 tbP1.Enabled = True
 

@@ -220,7 +220,7 @@ Partial Public Class BLEEditorForm
                         AddUniqLedId(arrColorLedIDs, LedColor)
 
 
-                    Case 5 'freq blink
+                    Case 5 'REPEAT
                         nLines = binRead.ReadInt32
                         nRepeat = binRead.ReadInt32
                         lvi.SubItems.Add(nLines)
@@ -237,7 +237,7 @@ Partial Public Class BLEEditorForm
 
                         AddUniqLedId(arrLedIDs, LedId)
 
-                    Case 3 'load num command
+                    Case 3 'wait
                         nDelay = binRead.ReadInt32
                         lvi.SubItems.Add(nDelay)
 
